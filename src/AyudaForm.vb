@@ -1,0 +1,6 @@
+''' <summary>
+''' Borderless, semi-transparent, manually placed window, configured entirely in the designer.
+''' </summary>
+Public Class AyudaForm
+
+End Class
