@@ -16,21 +16,22 @@ Public Class ARMAFormMdi
     Public VelVientoSoloTurbMAX() As Double
     ''' <summary>
     ''' Setting the count fires NumGLNumUpDwn_ValueChanged, which adds the grid rows the following
-    ''' lines fill, so it must come first.
+    ''' lines fill, so it must come first. The values are strings, as typed ones are: Mono's grid
+    ''' parses an edit to the type of the value the cell already holds.
     ''' </summary>
     Private Sub ARMAFormMdi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         NumGLNumUpDwn.Value = 3
         ProyectoLabel.Text = ""
         ArchivoLabel.Text = "Ninguno"
-        PropDatGrdView.Rows(0).Cells(0).Value = 1
-        PropDatGrdView.Rows(1).Cells(0).Value = 2
-        PropDatGrdView.Rows(2).Cells(0).Value = 3
-        PropDatGrdView.Rows(0).Cells(1).Value = 5
-        PropDatGrdView.Rows(1).Cells(1).Value = 10
-        PropDatGrdView.Rows(2).Cells(1).Value = 15
-        PropDatGrdView.Rows(0).Cells(2).Value = 16
-        PropDatGrdView.Rows(1).Cells(2).Value = 18
-        PropDatGrdView.Rows(2).Cells(2).Value = 20
+        PropDatGrdView.Rows(0).Cells(0).Value = "1"
+        PropDatGrdView.Rows(1).Cells(0).Value = "2"
+        PropDatGrdView.Rows(2).Cells(0).Value = "3"
+        PropDatGrdView.Rows(0).Cells(1).Value = "5"
+        PropDatGrdView.Rows(1).Cells(1).Value = "10"
+        PropDatGrdView.Rows(2).Cells(1).Value = "15"
+        PropDatGrdView.Rows(0).Cells(2).Value = "16"
+        PropDatGrdView.Rows(1).Cells(2).Value = "18"
+        PropDatGrdView.Rows(2).Cells(2).Value = "20"
         UnidadesTolStrCombBox.SelectedIndex = 0
         TipoTerrenoComboBox.SelectedIndex = 1
         DibujaPuntos()
@@ -135,6 +136,13 @@ Public Class ARMAFormMdi
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
+    ''' <summary>
+    ''' The hidden splash screen Presentacion is the application's main form, so closing it ends the
+    ''' program; Mono does not close it with this window, its owner.
+    ''' </summary>
+    Private Sub ARMAFormMdi_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Presentacion.Close()
+    End Sub
     Private Sub NombreDelProyectoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NombreDelProyectoToolStripMenuItem.Click
         Dim x As String
         Dim DefaultValue As String
@@ -180,7 +188,8 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
     End Sub
     ''' <summary>
     ''' Each character is checked on its own. Digits and at most one decimal point pass; any other
-    ''' character clears the cell.
+    ''' character clears the cell, before the message shows: the picture may repaint behind it and
+    ''' reads every cell as a number.
     ''' </summary>
     Private Sub PropDatGrdView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles PropDatGrdView.CellEndEdit
         Dim i, j As Integer
@@ -196,16 +205,16 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
                     For j = i + 1 To Len(PropDatGrdView.CurrentCell.Value.ToString) - 1
                         PropDatVal = PropDatGrdView.CurrentCell.Value.ToString(j)
                         If PropDatVal = "." Then
-                            MsgBox("Número Inválido", vbExclamation + vbOKOnly, "Error")
                             PropDatGrdView.CurrentCell.Value = ""
+                            MsgBox("Número Inválido", vbExclamation + vbOKOnly, "Error")
                             Exit Sub
                         End If
                     Next j
                 Else
                     If IsNumeric(PropDatVal) Then
                     Else
-                        MsgBox("Número Inválido", vbExclamation + vbOKOnly, "Error")
                         PropDatGrdView.CurrentCell.Value = ""
+                        MsgBox("Número Inválido", vbExclamation + vbOKOnly, "Error")
                         Exit Sub
                     End If
                 End If
