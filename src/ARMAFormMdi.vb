@@ -38,7 +38,8 @@ Public Class ARMAFormMdi
     End Sub
     ''' <summary>
     ''' Draws into a buffer and renders in one step to avoid flicker. DibujaPuntos draws the same
-    ''' picture, so keep the two in step.
+    ''' picture, so keep the two in step. The buffer covers the whole box, as in every form's Paint:
+    ''' Mono draws a buffer for a smaller clip rectangle from that rectangle's corner.
     ''' </summary>
     Private Sub PuntosPicBox_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PuntosPicBox.Paint
         Dim i As Integer
@@ -48,7 +49,7 @@ Public Class ARMAFormMdi
         w = PuntosPicBox.Width
         ' Obtener doble buffer
         Dim currentContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
-        Dim bufferedGraphics As BufferedGraphics = currentContext.Allocate(e.Graphics, e.ClipRectangle)
+        Dim bufferedGraphics As BufferedGraphics = currentContext.Allocate(e.Graphics, PuntosPicBox.ClientRectangle)
         ' Dibujar doble buffer
         bufferedGraphics.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         bufferedGraphics.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)

@@ -24,7 +24,7 @@ Public Class Graf1Form
         Dim CurrentContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Everything is drawn into this buffer and only appears when Render copies it to
         ' e.Graphics at the end.
-        Dim G As BufferedGraphics = CurrentContext.Allocate(e.Graphics, e.ClipRectangle)
+        Dim G As BufferedGraphics = CurrentContext.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
         G.Graphics.SmoothingMode = SmoothingMode.HighQuality
 
         G.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)

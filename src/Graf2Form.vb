@@ -26,7 +26,7 @@ Public Class Graf2Form
         Dim BufferSobre As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Everything is drawn into an off-screen buffer and shown in one step by Render, so the
         ' chart does not flicker while the grid and curve are built up.
-        Dim BufferColor As BufferedGraphics = BufferSobre.Allocate(e.Graphics, e.ClipRectangle)
+        Dim BufferColor As BufferedGraphics = BufferSobre.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
 
         With BufferColor
             .Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality

@@ -34,7 +34,7 @@ Public Class Graf3Form
         Dim hoja As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Everything is drawn off-screen and shown at once by Render at the end, so anything drawn
         ' after that call would not appear.
-        Dim grafs As BufferedGraphics = hoja.Allocate(e.Graphics, e.ClipRectangle)
+        Dim grafs As BufferedGraphics = hoja.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
 
         grafs.Graphics.SmoothingMode = SmoothingMode.HighQuality
 

@@ -23,7 +23,7 @@ Public Class Graf4Form
         Dim contexto As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Everything is drawn into this buffer and only appears on screen when Render copies it to
         ' e.Graphics.
-        Dim bufferGrafico As BufferedGraphics = contexto.Allocate(e.Graphics, e.ClipRectangle)
+        Dim bufferGrafico As BufferedGraphics = contexto.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
 
         bufferGrafico.Graphics.SmoothingMode = SmoothingMode.HighQuality
         bufferGrafico.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)

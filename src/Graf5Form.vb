@@ -30,7 +30,7 @@ Public Class Graf5Form
         ' All drawing goes into an off-screen buffer that is copied once by Render at the end,
         ' which avoids flicker. Nothing reaches the screen before Render.
         Dim grafBuffer As BufferedGraphicsContext = BufferedGraphicsManager.Current
-        Dim grafgraf As BufferedGraphics = grafBuffer.Allocate(e.Graphics, e.ClipRectangle)
+        Dim grafgraf As BufferedGraphics = grafBuffer.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
         grafgraf.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
         ' The background is painted first, so every later line and label sits on top of it.

@@ -6,7 +6,7 @@ Public Class InfoForm
     ''' </summary>
     Private Sub InfoForm_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Dim grafBuffer As BufferedGraphicsContext = BufferedGraphicsManager.Current
-        Dim grafgraf As BufferedGraphics = grafBuffer.Allocate(e.Graphics, e.ClipRectangle)
+        Dim grafgraf As BufferedGraphics = grafBuffer.Allocate(e.Graphics, Me.ClientRectangle)
         grafgraf.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         '########################################################################################
 

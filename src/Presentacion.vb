@@ -5,7 +5,7 @@ Public NotInheritable Class Presentacion
         Dim dibujo2 As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Drawing goes to an off-screen buffer and is copied to the screen only at Render, so the
         ' splash screen does not flicker.
-        Dim ventana As BufferedGraphics = dibujo2.Allocate(e.Graphics, e.ClipRectangle)
+        Dim ventana As BufferedGraphics = dibujo2.Allocate(e.Graphics, Me.ClientRectangle)
         ventana.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         Dim brocha As New HatchBrush(HatchStyle.SolidDiamond, Color.FromArgb(180, 0, 0), Color.FromArgb(173, 0, 0))
         ventana.Graphics.FillRectangle(brocha, Me.ClientRectangle)
