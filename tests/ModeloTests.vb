@@ -39,6 +39,23 @@ Public Class ModeloTests
         Return {1, 2, 3}.Select(Function(i) Desviacion(Serie(m.VelVientoTurb, i)) / (BOmega * (m.VelVientoMedia(i) * (CDbl(m.PropDatGrdView.Rows(i - 1).Cells(1).Value) / 10) ^ -0.167))).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Calculates the default points and opens the numeric results from the toolbar; Accion gets
+    ''' the main window and the results window, which is closed after it.
+    ''' </summary>
+    Private Shared Sub EnTablas(ByVal Accion As Action(Of ARMA___VIENTO_TURBULENTO.ARMAFormMdi, ARMA___VIENTO_TURBULENTO.ResultTablasForm))
+        Ui.Run(Sub()
+                   Dim m = Ui.Principal()
+                   Ui.Calcular(m, "Kaimal")
+                   Programa.Forms.ResultTablasForm = Nothing
+                   Ui.Responder(Tablas, Sub(f)
+                                            Accion(m, Programa.Forms.ResultTablasForm)
+                                            f.Close()
+                                        End Sub)
+                   m.ResultNumModeloToolStrBtn.PerformClick()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub J9_Calcular_BloqueaEntradasYGeneraElVientoDelModelo()
         Ui.Run(Sub()
@@ -93,119 +110,87 @@ Public Class ModeloTests
 
     <Fact>
     Public Sub J11_ResultadosNumericos_TablasYAjustes()
-        Ui.Run(Sub()
-                   Dim m = Ui.Principal()
-                   Ui.Calcular(m, "Kaimal")
-                   Programa.Forms.ResultTablasForm = Nothing
-                   Ui.Responder(Tablas, Sub(f)
-                                            Dim r = Programa.Forms.ResultTablasForm
-                                            Dim g As DataGridView = r.ResultModDatGrdView
-                                            Assert.Equal("Velocidad de Viento, solo Turbulencia", r.ResultCombBox.Text)
-                                            Assert.Equal({"GL 1", "GL 2", "GL 3"}, g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
-                                            Assert.Equal(6000, g.Rows.Count)
-                                            Assert.Equal(Math.Round(m.VelVientoSoloTurb(3, 6000), 5), g.Rows(5999).Cells(2).Value)
-                                            Ui.Teclear("Número de Decimales", "2")
-                                            r.NumDeDecimalesToolStripMenuItem1.PerformClick()
-                                            r.ResultCombBox.SelectedIndex = 1
-                                            Assert.Equal(Math.Round(m.VelVientoTurb(2, 1), 2), g.Rows(0).Cells(1).Value)
-                                            r.ResultCombBox.SelectedIndex = 0
-                                            Assert.Equal({"X", "Y", "Vm"}, g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
-                                            Assert.Equal({2.0, 10.0, 18.0}, g.Rows(1).Cells.Cast(Of DataGridViewCell).Select(Function(c) CDbl(c.Value)))
-                                            Ui.Teclear("Ancho de las Columnas", "120")
-                                            r.AnchoDeLasColumnasToolStripMenuItem1.PerformClick()
-                                            Assert.Equal(120, g.Columns(2).Width)
-                                            f.Close()
-                                        End Sub)
-                   m.ResultNumModeloToolStrBtn.PerformClick()
-               End Sub)
+        EnTablas(Sub(m, r)
+                     Dim g As DataGridView = r.ResultModDatGrdView
+                     Assert.Equal("Velocidad de Viento, solo Turbulencia", r.ResultCombBox.Text)
+                     Assert.Equal({"GL 1", "GL 2", "GL 3"}, g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+                     Assert.Equal(6000, g.Rows.Count)
+                     Assert.Equal(Math.Round(m.VelVientoSoloTurb(3, 6000), 5), g.Rows(5999).Cells(2).Value)
+                     Ui.Teclear("Número de Decimales", "2")
+                     r.NumDeDecimalesToolStripMenuItem1.PerformClick()
+                     r.ResultCombBox.SelectedIndex = 1
+                     Assert.Equal(Math.Round(m.VelVientoTurb(2, 1), 2), g.Rows(0).Cells(1).Value)
+                     r.ResultCombBox.SelectedIndex = 0
+                     Assert.Equal({"X", "Y", "Vm"}, g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+                     Assert.Equal({2.0, 10.0, 18.0}, g.Rows(1).Cells.Cast(Of DataGridViewCell).Select(Function(c) CDbl(c.Value)))
+                     Ui.Teclear("Ancho de las Columnas", "120")
+                     r.AnchoDeLasColumnasToolStripMenuItem1.PerformClick()
+                     Assert.Equal(120, g.Columns(2).Width)
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub J11_ResultadosNumericos_DecimalesDe0a15YAnchoDe50a200()
-        Ui.Run(Sub()
-                   Dim m = Ui.Principal()
-                   Ui.Calcular(m, "Kaimal")
-                   Programa.Forms.ResultTablasForm = Nothing
-                   Ui.Responder(Tablas, Sub(f)
-                                            Dim r = Programa.Forms.ResultTablasForm
-                                            r.ResultCombBox.SelectedIndex = 0
-                                            For Each Malo As String In {"16", "-1", "x"}
-                                                Ui.Teclear("Número de Decimales", Malo)
-                                                Ui.Avisa("ARMAVIENTOTURBULENTO", "Número Inválido")
-                                                r.NumDeDecimalesToolStripMenuItem1.PerformClick()
-                                                Assert.Equal(5, r.Decimales)
-                                            Next
-                                            For Each Malo As String In {"49", "201", "x"}
-                                                Ui.Teclear("Ancho de las Columnas", Malo)
-                                                Ui.Avisa("ARMAVIENTOTURBULENTO", "Número Inválido")
-                                                r.AnchoDeLasColumnasToolStripMenuItem1.PerformClick()
-                                                Assert.Equal(80, r.AnchCol)
-                                            Next
-                                            Ui.Teclear("Número de Decimales", "15")
-                                            r.NumDeDecimalesToolStripMenuItem1.PerformClick()
-                                            Ui.Teclear("Ancho de las Columnas", "200")
-                                            r.AnchoDeLasColumnasToolStripMenuItem1.PerformClick()
-                                            Assert.Equal({15, 200}, {r.Decimales, r.AnchCol})
-                                            f.Close()
-                                        End Sub)
-                   m.ResultNumModeloToolStrBtn.PerformClick()
-               End Sub)
+        EnTablas(Sub(m, r)
+                     r.ResultCombBox.SelectedIndex = 0
+                     For Each Malo As String In {"16", "-1", "x"}
+                         Ui.Teclear("Número de Decimales", Malo)
+                         Ui.Avisa("ARMAVIENTOTURBULENTO", "Número Inválido")
+                         r.NumDeDecimalesToolStripMenuItem1.PerformClick()
+                         Assert.Equal(5, r.Decimales)
+                     Next
+                     For Each Malo As String In {"49", "201", "x"}
+                         Ui.Teclear("Ancho de las Columnas", Malo)
+                         Ui.Avisa("ARMAVIENTOTURBULENTO", "Número Inválido")
+                         r.AnchoDeLasColumnasToolStripMenuItem1.PerformClick()
+                         Assert.Equal(80, r.AnchCol)
+                     Next
+                     Ui.Teclear("Número de Decimales", "15")
+                     r.NumDeDecimalesToolStripMenuItem1.PerformClick()
+                     Ui.Teclear("Ancho de las Columnas", "200")
+                     r.AnchoDeLasColumnasToolStripMenuItem1.PerformClick()
+                     Assert.Equal({15, 200}, {r.Decimales, r.AnchCol})
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub J12_Graficas_ClicDerechoGraficaLaColumna()
-        Ui.Run(Sub()
-                   Dim m = Ui.Principal()
-                   Ui.Calcular(m, "Kaimal")
-                   Programa.Forms.ResultTablasForm = Nothing
-                   Ui.Responder(Tablas, Sub(f)
-                                            Dim r = Programa.Forms.ResultTablasForm
-                                            Ui.Disparar(r.ResultModDatGrdView, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(1, 10, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
-                                            Assert.True(r.DatGrdViewContMenStr.Visible)
-                                            r.GrafColToolStripMenuItem.PerformClick()
-                                            Dim Grafica = Programa.Forms.Graf1Form
-                                            Assert.True(Grafica.Visible)
-                                            Assert.Equal("Gráfica VVTsT en el GL2", Grafica.Text)
-                                            Dim Caja As PictureBox = Grafica.GrafPicBox
-                                            Using Dibujo As New Bitmap(Caja.Width, Caja.Height)
-                                                Caja.DrawToBitmap(Dibujo, New Rectangle(0, 0, Caja.Width, Caja.Height))
-                                                ' The curve puts sample k of GL 2 at x = 90 + 0.14·(k - 1).
-                                                Dim Cian As Integer = Color.DarkCyan.ToArgb()
-                                                Assert.True(Enumerable.Range(22, Caja.Height - 24).Any(Function(y) Dibujo.GetPixel(510, y).ToArgb() = Cian))
-                                            End Using
-                                            Grafica.Close()
-                                            Assert.False(r.G1)
-                                            f.Close()
-                                        End Sub)
-                   m.ResultNumModeloToolStrBtn.PerformClick()
-               End Sub)
+        EnTablas(Sub(m, r)
+                     Ui.Disparar(r.ResultModDatGrdView, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(1, 10, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+                     Assert.True(r.DatGrdViewContMenStr.Visible)
+                     r.GrafColToolStripMenuItem.PerformClick()
+                     Dim Grafica = Programa.Forms.Graf1Form
+                     Assert.True(Grafica.Visible)
+                     Assert.Equal("Gráfica VVTsT en el GL2", Grafica.Text)
+                     Dim Caja As PictureBox = Grafica.GrafPicBox
+                     Using Dibujo As New Bitmap(Caja.Width, Caja.Height)
+                         Caja.DrawToBitmap(Dibujo, New Rectangle(0, 0, Caja.Width, Caja.Height))
+                         ' The curve puts sample k of GL 2 at x = 90 + 0.14·(k - 1).
+                         Dim Cian As Integer = Color.DarkCyan.ToArgb()
+                         Assert.True(Enumerable.Range(22, Caja.Height - 24).Any(Function(y) Dibujo.GetPixel(510, y).ToArgb() = Cian))
+                     End Using
+                     Grafica.Close()
+                     Assert.False(r.G1)
+                 End Sub)
     End Sub
 
     <Fact>
     Public Sub J12_Graficas_CincoComoMaximoYCerrarUnaLiberaSuLugar()
-        Ui.Run(Sub()
-                   Dim m = Ui.Principal()
-                   Ui.Calcular(m, "Kaimal")
-                   Programa.Forms.ResultTablasForm = Nothing
-                   Ui.Responder(Tablas, Sub(f)
-                                            Dim r = Programa.Forms.ResultTablasForm
-                                            For i As Integer = 1 To 5
-                                                r.GrafColToolStripMenuItem.PerformClick()
-                                            Next
-                                            Dim Graficas As Form() = {Programa.Forms.Graf1Form, Programa.Forms.Graf2Form, Programa.Forms.Graf3Form, Programa.Forms.Graf4Form, Programa.Forms.Graf5Form}
-                                            Assert.All(Graficas, Sub(g) Assert.True(g.Visible))
-                                            Ui.Avisa("Gráficas", "máximo de 5")
-                                            r.GrafColToolStripMenuItem.PerformClick()
-                                            Graficas(2).Close()
-                                            r.GrafColToolStripMenuItem.PerformClick()
-                                            Assert.True(Programa.Forms.Graf3Form.Visible)
-                                            For Each g As Form In {Programa.Forms.Graf1Form, Programa.Forms.Graf2Form, Programa.Forms.Graf3Form, Programa.Forms.Graf4Form, Programa.Forms.Graf5Form}
-                                                g.Close()
-                                            Next
-                                            f.Close()
-                                        End Sub)
-                   m.ResultNumModeloToolStrBtn.PerformClick()
-               End Sub)
+        EnTablas(Sub(m, r)
+                     For i As Integer = 1 To 5
+                         r.GrafColToolStripMenuItem.PerformClick()
+                     Next
+                     Dim Graficas As Form() = {Programa.Forms.Graf1Form, Programa.Forms.Graf2Form, Programa.Forms.Graf3Form, Programa.Forms.Graf4Form, Programa.Forms.Graf5Form}
+                     Assert.All(Graficas, Sub(g) Assert.True(g.Visible))
+                     Ui.Avisa("Gráficas", "máximo de 5")
+                     r.GrafColToolStripMenuItem.PerformClick()
+                     Graficas(2).Close()
+                     r.GrafColToolStripMenuItem.PerformClick()
+                     Assert.True(Programa.Forms.Graf3Form.Visible)
+                     For Each g As Form In {Programa.Forms.Graf1Form, Programa.Forms.Graf2Form, Programa.Forms.Graf3Form, Programa.Forms.Graf4Form, Programa.Forms.Graf5Form}
+                         g.Close()
+                     Next
+                 End Sub)
     End Sub
 
     <Fact>
