@@ -12,8 +12,10 @@ Module Ui
     Private Puerta As Control
     Private ReadOnly Pasos As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private FalloRespuesta As Exception
+    Private Atascado As Boolean
 
     Public Sub Run(ByVal Accion As Action)
+        If Atascado Then Throw New InvalidOperationException("Una prueba anterior dejó el hilo esperando una ventana")
         If Puerta Is Nothing Then
             Dim Lista As New ManualResetEvent(False)
             Dim Hilo As New Thread(Sub() Bucle(Lista))
@@ -35,7 +37,10 @@ Module Ui
                     Fallo = ex
                 End Try
             End Sub))
-        If Not Fin.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("La prueba quedó esperando una ventana")
+        If Not Fin.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3)) Then
+            Atascado = True
+            Throw New TimeoutException("La prueba quedó esperando una ventana")
+        End If
         If Fallo IsNot Nothing Then ExceptionDispatchInfo.Capture(Fallo).Throw()
     End Sub
 
