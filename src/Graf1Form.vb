@@ -1,12 +1,17 @@
 Imports System.Drawing.Drawing2D
 
 Public Class Graf1Form
+    ' The column and kind of series (TipoResp 2 or 3) that this window was opened with; Load
+    ' takes them from ResultTablasForm, whose own values change with the next graph.
+    Private ColSelec, TipoResp As Integer
 
     Private Sub Graf1Form_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ResultTablasForm.G1 = False
     End Sub
 
     Private Sub Graf1Form_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ColSelec = ResultTablasForm.ColSelec
+        TipoResp = ResultTablasForm.TipoResp
         ' TipoResp 2 shows total speed and 3 shows turbulence alone. Other values leave the
         ' caption unchanged.
         If ResultTablasForm.TipoResp = 2 Then
@@ -72,22 +77,22 @@ Public Class Graf1Form
 
         Dim Fauna10 As System.Drawing.Font = New System.Drawing.Font("Arial Narrow", 10.5!, (System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic))
         Dim Fauna11 As System.Drawing.Font = New System.Drawing.Font("Arial Narrow", 11.0!)
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             ' Text is centred vertically on y = 10 within the 20 px bar.
             G.Graphics.DrawString("V. Vient. (m/s)", Fauna10, Brushes.Yellow, 2, 10 - Fauna10.Height / 2)
-            G.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & CStr(ResultTablasForm.ColSelec) & "   (6000 Puntos)", Fauna10, Brushes.Yellow, 90, 10 - Fauna10.Height / 2)
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+            G.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & CStr(ColSelec) & "   (6000 Puntos)", Fauna10, Brushes.Yellow, 90, 10 - Fauna10.Height / 2)
+        ElseIf TipoResp = 3 Then
             G.Graphics.DrawString("V. Vient. (m/s)", Fauna10, Brushes.Yellow, 2, 10 - Fauna10.Height / 2)
-            G.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & CStr(ResultTablasForm.ColSelec) & "   (6000 Puntos)", Fauna10, Brushes.Yellow, 90, 10 - Fauna10.Height / 2)
+            G.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & CStr(ColSelec) & "   (6000 Puntos)", Fauna10, Brushes.Yellow, 90, 10 - Fauna10.Height / 2)
         End If
 
 
-        Dim ColSel As Int32 = ResultTablasForm.ColSelec
+        Dim ColSel As Int32 = ColSelec
         Dim GrafPen As Pen = Pens.DarkCyan
         Dim GPoint6000(5999) As Point
 
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             For i = 0 To 5999
                 ' Sample i sits at x = 90 + 0.14*i, so 6000 samples span x = 90 to about 930,
                 ' between the two border lines. The y value puts the mean at 100 and a deviation
@@ -96,7 +101,7 @@ Public Class Graf1Form
                 ' nonzero or the Point conversion fails.
                 GPoint6000(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColSel, i + 1) - ARMAFormMdi.VelVientoMedia(ColSel)) / ARMAFormMdi.VelVientoTurbMAX(ColSel)))
             Next
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             For i = 0 To 5999
                 ' Same scale as above, but with no mean removed, so zero turbulence plots at y =
                 ' 100.
@@ -108,7 +113,7 @@ Public Class Graf1Form
         G.Graphics.DrawCurve(GrafPen, GPoint6000, 0)
 
         Dim StrAux As String
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel), 3))
             G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - Fauna11.Height / 2)
             ' Label heights match the curve scale: a value of mean + max*6/7 plots at y = 40 and
@@ -121,7 +126,7 @@ Public Class Graf1Form
             G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - Fauna11.Height / 2)
             StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel) - ARMAFormMdi.VelVientoTurbMAX(ColSel) * 6 / 7, 3))
             G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - Fauna11.Height / 2)
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             ' Turbulence alone is centred on zero, so the middle label is 0 rather than a mean.
             StrAux = CStr(0)
             G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - Fauna11.Height / 2)

@@ -1,4 +1,7 @@
 Public Class Graf2Form
+    ' The column and kind of series (TipoResp 2 or 3) that this window was opened with; Load
+    ' takes them from ResultTablasForm, whose own values change with the next graph.
+    Private ColSelec, TipoResp As Integer
 
     ''' <summary>
     ''' Clears the results window's flag so it knows this chart has closed.
@@ -8,6 +11,8 @@ Public Class Graf2Form
     End Sub
 
     Private Sub Graf2Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ColSelec = ResultTablasForm.ColSelec
+        TipoResp = ResultTablasForm.TipoResp
         ' Only response types 2 and 3 get a title; any other value keeps the designer text.
         If ResultTablasForm.TipoResp = 2 Then
             Me.Text = "Gráfica VVT en el GL" & ResultTablasForm.ColSelec
@@ -85,26 +90,26 @@ Public Class Graf2Form
             Dim FuenteTitulo As New Font("Arial Narrow", 10.5, FontStyle.Bold Or FontStyle.Italic)
             Dim FuenteEjes As New Font("Arial Narrow", 11)
 
-            If ResultTablasForm.TipoResp = 2 Then
+            If TipoResp = 2 Then
                 .Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, CSng(10 - (FuenteTitulo.Height / 2)))
-                .Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ResultTablasForm.ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, CSng(10 - (FuenteTitulo.Height / 2)))
-            ElseIf ResultTablasForm.TipoResp = 3 Then
+                .Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, CSng(10 - (FuenteTitulo.Height / 2)))
+            ElseIf TipoResp = 3 Then
                 .Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, CSng(10 - (FuenteTitulo.Height / 2)))
-                .Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ResultTablasForm.ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, CSng(10 - (FuenteTitulo.Height / 2)))
+                .Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, CSng(10 - (FuenteTitulo.Height / 2)))
             End If
 
-            Dim CorrecionGL As Integer = ResultTablasForm.ColSelec
+            Dim CorrecionGL As Integer = ColSelec
             Dim Lapiz As Pen = System.Drawing.Pens.DarkCyan
 
             ' The samples are read from index 1 to 6000, so point i takes sample i + 1.
             Dim Puntos(5999) As Point
-            If ResultTablasForm.TipoResp = 2 Then
+            If TipoResp = 2 Then
                 For i = 0 To 5999
                     ' x = 0.14·i + 90 spreads the 6000 samples from 90 to about 930. y puts the
                     ' mean at 100, and a deviation of ±max lands at 30 or 170.
                     Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(CorrecionGL, i + 1) - ARMAFormMdi.VelVientoMedia(CorrecionGL)) / ARMAFormMdi.VelVientoTurbMAX(CorrecionGL)))
                 Next
-            ElseIf ResultTablasForm.TipoResp = 3 Then
+            ElseIf TipoResp = 3 Then
                 For i = 0 To 5999
                     Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(CorrecionGL, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(CorrecionGL)))
                 Next
@@ -114,7 +119,7 @@ Public Class Graf2Form
             ' spline.
             .Graphics.DrawCurve(Lapiz, Puntos, 0)
 
-            If ResultTablasForm.TipoResp = 2 Then
+            If TipoResp = 2 Then
                 ' Labels sit at 0, ±3/7 and ±6/7 of the maximum because 70·3/7 = 30 and 70·6/7 =
                 ' 60 px match the grid lines. For example, mean 10 and max 3.5 give 13 at the top
                 ' label.
@@ -134,7 +139,7 @@ Public Class Graf2Form
 
                 Codigo = System.Math.Round(ARMAFormMdi.VelVientoMedia(CorrecionGL) - ARMAFormMdi.VelVientoTurbMAX(CorrecionGL) * (6 / 7), 3)
                 .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(158 - (FuenteEjes.Height / 2)))
-            ElseIf ResultTablasForm.TipoResp = 3 Then
+            ElseIf TipoResp = 3 Then
                 ' Turbulence alone is plotted around zero, so the middle label is 0 rather than
                 ' the mean.
                 Codigo = 0

@@ -5,16 +5,21 @@ Imports System.Math
 Imports System.Drawing.Drawing2D
 
 ''' <summary>
-''' Plots the wind speed series of column ResultTablasForm.ColSelec, either the full speed (TipoResp
-''' 2) or the turbulence alone (TipoResp 3).
+''' Plots the wind speed series of the column chosen in ResultTablasForm when it opens, either
+''' the full speed (TipoResp 2) or the turbulence alone (TipoResp 3).
 ''' </summary>
 Public Class Graf3Form
+    ' The column and kind of series (TipoResp 2 or 3) that this window was opened with; Load
+    ' takes them from ResultTablasForm, whose own values change with the next graph.
+    Private ColSelec, TipoResp As Integer
 
     Private Sub Graf3Form_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
         ResultTablasForm.G3 = False 'Avisa de que la Graf3Form ya no existe.
     End Sub
 
     Private Sub Graf3Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ColSelec = ResultTablasForm.ColSelec
+        TipoResp = ResultTablasForm.TipoResp
 
         ' Any TipoResp other than 2 or 3 leaves the designer title unchanged.
         If ResultTablasForm.TipoResp = 2 Then
@@ -89,28 +94,28 @@ Public Class Graf3Form
 
         Dim fontArmaN_i10_b_2 As New Font("Arial Narrow", 10.5, FontStyle.Bold Or FontStyle.Italic)
         Dim FontArmaN_11 As New Font("Arial Narrow", 11)
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             ' Subtracting half the font height centres the text in the 20-pixel title bar.
             grafs.Graphics.DrawString("V. Vient. (m/s)", fontArmaN_i10_b_2, Brushes.Yellow, 2, CSng(10 - fontArmaN_i10_b_2.Height / 2))
-            grafs.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ResultTablasForm.ColSelec & "   (6000 Puntos)", fontArmaN_i10_b_2, Brushes.Yellow, 90, CSng(10 - fontArmaN_i10_b_2.Height / 2))
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+            grafs.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", fontArmaN_i10_b_2, Brushes.Yellow, 90, CSng(10 - fontArmaN_i10_b_2.Height / 2))
+        ElseIf TipoResp = 3 Then
             grafs.Graphics.DrawString("V. Vient. (m/s)", fontArmaN_i10_b_2, Brushes.Yellow, 2, CSng(10 - fontArmaN_i10_b_2.Height / 2))
-            grafs.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ResultTablasForm.ColSelec & "   (6000 Puntos)", fontArmaN_i10_b_2, Brushes.Yellow, 90, CSng(10 - fontArmaN_i10_b_2.Height / 2))
+            grafs.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", fontArmaN_i10_b_2, Brushes.Yellow, 90, CSng(10 - fontArmaN_i10_b_2.Height / 2))
         End If
 
-        Dim num_columnas As Integer = ResultTablasForm.ColSelec                                       'la columna (Grado de Libertad) a analizar
+        Dim num_columnas As Integer = ColSelec                                       'la columna (Grado de Libertad) a analizar
         Dim LapiDU As Pen = Pens.DarkCyan
         ' The series arrays are read at i + 1, so samples 1 to 6000 fill indexes 0 to 5999.
         Dim Puntos(5999) As Point                                                                   'hay 6000 puntos para cada gráfica
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             For i = 0 To 5999
                 ' A deviation of +max from the mean lands at y = 30, zero at y = 100 and -max at y
                 ' = 170. A zero maximum gives an infinite or NaN ratio, and converting that to
                 ' Integer throws OverflowException.
                 Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(num_columnas, i + 1) - ARMAFormMdi.VelVientoMedia(num_columnas)) / ARMAFormMdi.VelVientoTurbMAX(num_columnas)))
             Next
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             For i = 0 To 5999
                 ' The turbulence is not offset by a mean, so zero sits at y = 100, where the "0"
                 ' label goes.
@@ -123,7 +128,7 @@ Public Class Graf3Form
 
 
         Dim textoV As String                                                                            'dará los distintos Valores de la Gráfica
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas), 3)
             ' The label is centred on x = 38 and drawn 2 pixels above the curve height of its
             ' value.
@@ -138,7 +143,7 @@ Public Class Graf3Form
             grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(128 - FontArmaN_11.Height / 2))
             textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas) - ARMAFormMdi.VelVientoTurbMAX(num_columnas) * 6 / 7, 3)
             grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(158 - FontArmaN_11.Height / 2))
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             textoV = CStr(0)
             grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(98 - FontArmaN_11.Height / 2))
             textoV = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(num_columnas) * 6 / 7, 3)

@@ -1,12 +1,17 @@
 Imports System.Drawing.Drawing2D
 
 Public Class Graf4Form
+    ' The column and kind of series (TipoResp 2 or 3) that this window was opened with; Load
+    ' takes them from ResultTablasForm, whose own values change with the next graph.
+    Private ColSelec, TipoResp As Integer
 
     Private Sub Graf4Form_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         ResultTablasForm.G4 = False
     End Sub
 
     Private Sub Graf4Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ColSelec = ResultTablasForm.ColSelec
+        TipoResp = ResultTablasForm.TipoResp
         ' Only TipoResp 2 or 3 sets a title; any other value keeps the designer text.
         If ResultTablasForm.TipoResp = 2 Then
             Me.Text = "Gráfica VVT en el GL" & ResultTablasForm.ColSelec
@@ -83,21 +88,21 @@ Public Class Graf4Form
 
         ' For any TipoResp other than 2 or 3, no title is drawn and puntos keeps 6000 points at
         ' (0,0).
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             bufferGrafico.Graphics.DrawString("V. Vient. (m/s)", FuenteLeyenda, Brushes.Yellow, 2, 10 - (FuenteLeyenda.Height / 2))
-            bufferGrafico.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ResultTablasForm.ColSelec & _
+            bufferGrafico.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & _
                                               "   (6000 Puntos)", FuenteLeyenda, Brushes.Yellow, 90, 10 - (FuenteLeyenda.Height / 2))
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             bufferGrafico.Graphics.DrawString("V. Vient. (m/s)", FuenteLeyenda, Brushes.Yellow, 2, 10 - (FuenteLeyenda.Height / 2))
-            bufferGrafico.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ResultTablasForm.ColSelec & _
+            bufferGrafico.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & _
                                               "   (6000 Puntos)", FuenteLeyenda, Brushes.Yellow, 90, 10 - (FuenteLeyenda.Height / 2))
         End If
 
-        Dim Col As Integer = ResultTablasForm.ColSelec
+        Dim Col As Integer = ColSelec
         Dim LapizPerfil As Pen = Pens.DarkCyan
         Dim puntos(5999) As Point
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             For i2 As Integer = 0 To 5999
                 ' Sample i is drawn at x = 0.14*i + 90, so the 6000 samples run from x = 90 to
                 ' about 929.9, just inside the border at ancho - 10 (930 for the 940-pixel box).
@@ -108,7 +113,7 @@ Public Class Graf4Form
                 ' then throws.
                 puntos(i2) = New Point(0.14 * i2 + 90, 100 - (70 * ((ARMAFormMdi.VelVientoTurb(Col, i2 + 1) - ARMAFormMdi.VelVientoMedia(Col)) / ARMAFormMdi.VelVientoTurbMAX(Col))))
             Next
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             For i3 As Integer = 0 To 5999
                 ' Same mapping as above, but there is no mean to subtract because this series is
                 ' already centred on zero.
@@ -121,7 +126,7 @@ Public Class Graf4Form
 
         Dim StrValores As String
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
 
             StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(Col), 3)
             ' Each label is centred on x = 38 inside the 80-pixel left strip by subtracting half
@@ -148,7 +153,7 @@ Public Class Graf4Form
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 158 - (FuenteValores.Height / 2))
 
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
 
             ' The turbulence-only series is centred on zero, so the middle row is always labelled
             ' 0.

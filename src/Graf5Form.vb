@@ -1,4 +1,7 @@
 Public Class Graf5Form
+    ' The column and kind of series (TipoResp 2 or 3) that this window was opened with; Load
+    ' takes them from ResultTablasForm, whose own values change with the next graph.
+    Private ColSelec, TipoResp As Integer
 
     ''' <summary>
     ''' The flag lives on ResultTablasForm, so it is cleared here on close; otherwise it would stay
@@ -13,6 +16,8 @@ Public Class Graf5Form
     ''' turbulence only. For any other code the designer title stays.
     ''' </summary>
     Private Sub Graf5Form_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ColSelec = ResultTablasForm.ColSelec
+        TipoResp = ResultTablasForm.TipoResp
         If ResultTablasForm.TipoResp = 2 Then
             Me.Text = "Gráfica VVT en el GL" & ResultTablasForm.ColSelec
         ElseIf ResultTablasForm.TipoResp = 3 Then
@@ -99,19 +104,19 @@ Public Class Graf5Form
         Dim fuenteLet As New Font("Arial Narrow", 10.5, FontStyle.Bold Or FontStyle.Italic)
         Dim fuenteNum As New Font("Arial Narrow", 11)
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             ' A y of 10 - Height / 2 centres the text vertically in the 20 px strip.
             grafgraf.Graphics.DrawString("V. Vient. (m/s)", fuenteLet, Brushes.Yellow, 2.0!, CSng(10 - fuenteLet.Height / 2))
-            grafgraf.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ResultTablasForm.ColSelec & "   (6000 Puntos)", fuenteLet, Brushes.Yellow, 90.0!, CSng(10 - fuenteLet.Height / 2))
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+            grafgraf.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", fuenteLet, Brushes.Yellow, 90.0!, CSng(10 - fuenteLet.Height / 2))
+        ElseIf TipoResp = 3 Then
             grafgraf.Graphics.DrawString("V. Vient. (m/s)", fuenteLet, Brushes.Yellow, 2.0!, CSng(10 - fuenteLet.Height / 2))
-            grafgraf.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ResultTablasForm.ColSelec & "   (6000 Puntos)", fuenteLet, Brushes.Yellow, 90.0!, CSng(10 - fuenteLet.Height / 2))
+            grafgraf.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", fuenteLet, Brushes.Yellow, 90.0!, CSng(10 - fuenteLet.Height / 2))
         End If
 
         'Aquí está la curva
-        Dim ColX As Integer = ResultTablasForm.ColSelec : Dim arialPen As Pen = Pens.DarkCyan : Dim Curva(5999) As Point
+        Dim ColX As Integer = ColSelec : Dim arialPen As Pen = Pens.DarkCyan : Dim Curva(5999) As Point
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             For i = 0 To 5999
                 ' The time index is i + 1, so samples 1 to 6000 are read. For x, i = 0 gives 90
                 ' and i = 5999 gives 930. For y, a deviation of 0 gives 100, +max gives 30 and
@@ -119,7 +124,7 @@ Public Class Graf5Form
                 ' or NaN value.
                 Curva(i) = New Point(CInt(0.14 * i + 90), CInt(100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColX, i + 1) - ARMAFormMdi.VelVientoMedia(ColX)) / ARMAFormMdi.VelVientoTurbMAX(ColX))))
             Next
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             For i = 0 To 5999
                 ' The value is used as stored, with no mean subtracted, so the 0 line sits at y =
                 ' 100.
@@ -131,7 +136,7 @@ Public Class Graf5Form
         grafgraf.Graphics.DrawCurve(arialPen, Curva, 0.0F)
         Dim unidadSizeF As SizeF, Valor As String
 
-        If ResultTablasForm.TipoResp = 2 Then
+        If TipoResp = 2 Then
             ' Valor is a String, so the rounded Double is converted to text. For example, 12.3456
             ' becomes "12.346".
             Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX), 3)
@@ -147,7 +152,7 @@ Public Class Graf5Form
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(128 - fuenteNum.Height / 2))
             Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX) - ARMAFormMdi.VelVientoTurbMAX(ColX) * (6 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(158 - fuenteNum.Height / 2))
-        ElseIf ResultTablasForm.TipoResp = 3 Then
+        ElseIf TipoResp = 3 Then
             Valor = 0
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(98 - fuenteNum.Height / 2))
 

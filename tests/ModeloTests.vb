@@ -163,12 +163,25 @@ Public Class ModeloTests
                      Assert.True(Grafica.Visible)
                      Assert.Equal("Gráfica VVTsT en el GL2", Grafica.Text)
                      Dim Caja As PictureBox = Grafica.GrafPicBox
-                     Using Dibujo As New Bitmap(Caja.Width, Caja.Height)
-                         Caja.DrawToBitmap(Dibujo, New Rectangle(0, 0, Caja.Width, Caja.Height))
+                     Dim Dibujar = Function()
+                                       Dim b As New Bitmap(Caja.Width, Caja.Height)
+                                       Caja.DrawToBitmap(b, New Rectangle(0, 0, Caja.Width, Caja.Height))
+                                       Return b
+                                   End Function
+                     Using Dibujo As Bitmap = Dibujar()
                          ' The curve puts sample k of GL 2 at x = 90 + 0.14·(k - 1).
                          Dim Cian As Integer = Color.DarkCyan.ToArgb()
                          Assert.True(Enumerable.Range(22, Caja.Height - 24).Any(Function(y) Dibujo.GetPixel(510, y).ToArgb() = Cian))
+                         ' A second graph of another table and column leaves the first one's picture as it was.
+                         r.ResultCombBox.SelectedIndex = 1
+                         Ui.Disparar(r.ResultModDatGrdView, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(0, 10, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+                         r.GrafColToolStripMenuItem.PerformClick()
+                         Assert.Equal("Gráfica VVT en el GL1", Programa.Forms.Graf2Form.Text)
+                         Using Otro As Bitmap = Dibujar()
+                             Assert.True(Enumerable.Range(0, Caja.Width).All(Function(x) Enumerable.Range(0, Caja.Height).All(Function(y) Otro.GetPixel(x, y) = Dibujo.GetPixel(x, y))))
+                         End Using
                      End Using
+                     Programa.Forms.Graf2Form.Close()
                      Grafica.Close()
                      Assert.False(r.G1)
                  End Sub)
