@@ -51,25 +51,27 @@ Public Class ARMAFormMdi
         Dim currentContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
         Dim bufferedGraphics As BufferedGraphics = currentContext.Allocate(e.Graphics, PuntosPicBox.ClientRectangle)
         ' Dibujar doble buffer
+        Dim BackBrush As New SolidBrush(Color.FromArgb(230, 230, 230)), TitleBrush As New SolidBrush(Color.FromArgb(61, 68, 88)), PointBrush As New SolidBrush(Color.FromArgb(200, 0, 0))
+        Dim GridPen As New Pen(Color.FromArgb(235, 235, 235)), MajorGridPen As New Pen(Color.FromArgb(242, 242, 242)), BorderPen As New Pen(Color.FromArgb(39, 45, 56))
         bufferedGraphics.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-        bufferedGraphics.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)
+        bufferedGraphics.Graphics.FillRectangle(BackBrush, Me.ClientRectangle)
         ' Dibuja los ejes y los pueden de distancia
         For i = 1 To (h / 10)
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), 0, i * 10, w, i * 10)
+            bufferedGraphics.Graphics.DrawLine(GridPen, 0, i * 10, w, i * 10)
         Next
         For i = 1 To w / 10
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), i * 10, 0, i * 10, h)
+            bufferedGraphics.Graphics.DrawLine(GridPen, i * 10, 0, i * 10, h)
         Next
         For i = (h / 10) - 1 To 1 Step -5
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), 0, i * 10, w, i * 10)
+            bufferedGraphics.Graphics.DrawLine(MajorGridPen, 0, i * 10, w, i * 10)
         Next
         For i = 1 To w / 10 Step 5
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), i * 10, 0, i * 10, h)
+            bufferedGraphics.Graphics.DrawLine(MajorGridPen, i * 10, 0, i * 10, h)
         Next
         ' Dibujar Titulo (Puntos a analizar)
-        bufferedGraphics.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, w, 20)
-        bufferedGraphics.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, w - 1, h - 1)
-        bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, w - 1, 20)
+        bufferedGraphics.Graphics.FillRectangle(TitleBrush, 0, 0, w, 20)
+        bufferedGraphics.Graphics.DrawRectangle(BorderPen, 0, 0, w - 1, h - 1)
+        bufferedGraphics.Graphics.DrawLine(BorderPen, 0, 20, w - 1, 20)
         ' Dibuja ejes cartesianos (x,y)
         Dim GradBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(70, 0), Color.LimeGreen, Color.Green)
         Dim Pen1 As New Pen(GradBrush, 4)
@@ -127,12 +129,15 @@ Public Class ARMAFormMdi
         ' starts at 4 + 644 * 0.88, about 570.7.
         For i = 1 To GL
             ' Dibuja los puntos a analizar
-            bufferedGraphics.Graphics.FillEllipse(New SolidBrush(Color.FromArgb(200, 0, 0)), CSng(4 + w * 0.88 * (x(i) / Vmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
+            bufferedGraphics.Graphics.FillEllipse(PointBrush, CSng(4 + w * 0.88 * (x(i) / Vmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
             ' Dibuja los datos de Vm(x,y) de cada punto a analizar
-            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, New SolidBrush(Color.FromArgb(200, 0, 0)), 14 + w * 0.88 * (x(i) / Vmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
-            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, New SolidBrush(Color.FromArgb(200, 0, 0)), 14 + w * 0.88 * (x(i) / Vmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
         Next i
         bufferedGraphics.Render()
+        bufferedGraphics.Dispose()
+        BackBrush.Dispose() : TitleBrush.Dispose() : PointBrush.Dispose() : GridPen.Dispose() : MajorGridPen.Dispose() : BorderPen.Dispose()
+        GradBrush.Dispose() : Pen1.Dispose() : GradBrush2.Dispose() : Pen2.Dispose() : Font1.Dispose() : Font2.Dispose() : Font3.Dispose()
     End Sub
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
@@ -188,9 +193,9 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
         ArchivoLabel.Text = "Ninguno"
     End Sub
     ''' <summary>
-    ''' Each character is checked on its own. Digits and at most one decimal point pass; any other
-    ''' character clears the cell, before the message shows: the picture may repaint behind it and
-    ''' reads every cell as a number.
+    ''' Each character is checked on its own. Digits and at most one decimal point pass, but not a
+    ''' point alone; any other character clears the cell, before the message shows: the picture
+    ''' may repaint behind it and reads every cell as a number.
     ''' </summary>
     Private Sub PropDatGrdView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles PropDatGrdView.CellEndEdit
         Dim i, j As Integer
@@ -202,7 +207,7 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
             For i = 0 To Len(PropDatGrdView.CurrentCell.Value.ToString) - 1
                 PropDatVal = PropDatGrdView.CurrentCell.Value.ToString(i)
                 If IsNumeric(PropDatVal) Then
-                ElseIf PropDatVal = "." Then
+                ElseIf PropDatVal = "." And Len(CurText) > 1 Then
                     For j = i + 1 To Len(PropDatGrdView.CurrentCell.Value.ToString) - 1
                         PropDatVal = PropDatGrdView.CurrentCell.Value.ToString(j)
                         If PropDatVal = "." Then
@@ -930,25 +935,28 @@ CeldasVacias:
         Dim h, w As Single
         h = PuntosPicBox.Height
         w = PuntosPicBox.Width
+        Dim picGraphics As Graphics = PuntosPicBox.CreateGraphics
         Dim currentContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
-        Dim bufferedGraphics As BufferedGraphics = currentContext.Allocate(PuntosPicBox.CreateGraphics, PuntosPicBox.ClientRectangle)
+        Dim bufferedGraphics As BufferedGraphics = currentContext.Allocate(picGraphics, PuntosPicBox.ClientRectangle)
+        Dim BackBrush As New SolidBrush(Color.FromArgb(230, 230, 230)), TitleBrush As New SolidBrush(Color.FromArgb(61, 68, 88)), PointBrush As New SolidBrush(Color.FromArgb(200, 0, 0))
+        Dim GridPen As New Pen(Color.FromArgb(235, 235, 235)), MajorGridPen As New Pen(Color.FromArgb(242, 242, 242)), BorderPen As New Pen(Color.FromArgb(39, 45, 56))
         bufferedGraphics.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-        bufferedGraphics.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)
+        bufferedGraphics.Graphics.FillRectangle(BackBrush, Me.ClientRectangle)
         For i = 1 To (h / 10)
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), 0, i * 10, w, i * 10)
+            bufferedGraphics.Graphics.DrawLine(GridPen, 0, i * 10, w, i * 10)
         Next
         For i = 1 To w / 10
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), i * 10, 0, i * 10, h)
+            bufferedGraphics.Graphics.DrawLine(GridPen, i * 10, 0, i * 10, h)
         Next
         For i = (h / 10) - 1 To 1 Step -5
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), 0, i * 10, w, i * 10)
+            bufferedGraphics.Graphics.DrawLine(MajorGridPen, 0, i * 10, w, i * 10)
         Next
         For i = 1 To w / 10 Step 5
-            bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), i * 10, 0, i * 10, h)
+            bufferedGraphics.Graphics.DrawLine(MajorGridPen, i * 10, 0, i * 10, h)
         Next
-        bufferedGraphics.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, w, 20)
-        bufferedGraphics.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, w - 1, h - 1)
-        bufferedGraphics.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, w - 1, 20)
+        bufferedGraphics.Graphics.FillRectangle(TitleBrush, 0, 0, w, 20)
+        bufferedGraphics.Graphics.DrawRectangle(BorderPen, 0, 0, w - 1, h - 1)
+        bufferedGraphics.Graphics.DrawLine(BorderPen, 0, 20, w - 1, 20)
         Dim GradBrush As New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(70, 0), Color.LimeGreen, Color.Green)
         Dim Pen1 As New Pen(GradBrush, 4)
         Dim GradBrush2 As New Drawing2D.LinearGradientBrush(New Point(10, h - 0), New Point(10, h - 70), Color.LimeGreen, Color.Green)
@@ -997,11 +1005,14 @@ CeldasVacias:
         End If
         Dim Font3 As Font = New Font("Arial Narrow", 10, FontStyle.Bold)
         For i = 1 To GL
-            bufferedGraphics.Graphics.FillEllipse(New SolidBrush(Color.FromArgb(200, 0, 0)), CSng(4 + w * 0.88 * (x(i) / Vmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
-            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, New SolidBrush(Color.FromArgb(200, 0, 0)), 14 + w * 0.88 * (x(i) / Vmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
-            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, New SolidBrush(Color.FromArgb(200, 0, 0)), 14 + w * 0.88 * (x(i) / Vmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.FillEllipse(PointBrush, CSng(4 + w * 0.88 * (x(i) / Vmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
+            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
         Next i
         bufferedGraphics.Render()
+        bufferedGraphics.Dispose() : picGraphics.Dispose()
+        BackBrush.Dispose() : TitleBrush.Dispose() : PointBrush.Dispose() : GridPen.Dispose() : MajorGridPen.Dispose() : BorderPen.Dispose()
+        GradBrush.Dispose() : Pen1.Dispose() : GradBrush2.Dispose() : Pen2.Dispose() : Font1.Dispose() : Font2.Dispose() : Font3.Dispose()
     End Sub
     Private Sub AyudaTipoTerrBtn_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles AyudaTipoTerrBtn.MouseEnter
         AyudaForm.BackgroundImage = My.Resources.PerfTerrMETEXP

@@ -69,7 +69,7 @@ Public Class Graf1Form
         G.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, LadoW, 20)
         G.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, LadoW - 1, LadoH - 1)
         G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, LadoW - 1, 20)
-        G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, LadoH - 1, 20)
+        G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, LadoW - 1, 20)
         ' The x scale is fixed at 0.14 px per sample, so these borders fit the curve only at the
         ' 940 px box width.
         G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, LadoH - 2)
@@ -141,6 +141,9 @@ Public Class Graf1Form
         End If
 
         G.Render()
+        G.Dispose()
+        Fauna10.Dispose()
+        Fauna11.Dispose()
     End Sub
 
 End Class

@@ -80,7 +80,7 @@ Public Class Graf2Form
 
             .Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, C - 1, L - 1)
             .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, C - 1, 20)
-            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, L - 1, 20)
+            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, C - 1, 20)
             ' The axes at x = 90 and C - 10 frame the plot; 90 is also the x offset of the first
             ' sample.
             .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, L - 2)
@@ -159,6 +159,9 @@ Public Class Graf2Form
             End If
 
             .Render()
+            .Dispose()
+            FuenteTitulo.Dispose()
+            FuenteEjes.Dispose()
         End With
     End Sub
 End Class

@@ -86,7 +86,7 @@ Public Class Graf3Form
         grafs.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, ancho, 20)                       'barra titulo
         grafs.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, ancho - 1, alto - 1)    'cuadro perímetro
         grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, ancho - 1, 20)              'linea horizontal 
-        grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, alto - 1, 20)
+        grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, ancho - 1, 20)
         ' The lines at x = 90 and ancho - 10 bound the plot; the curve runs from x = 90 to about
         ' 930, which fits the default width of 940.
         grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, alto - 2)
@@ -157,6 +157,9 @@ Public Class Graf3Form
         End If
 
         grafs.Render()
+        grafs.Dispose()
+        fontArmaN_i10_b_2.Dispose()
+        FontArmaN_11.Dispose()
 
     End Sub
 

@@ -76,7 +76,7 @@ Public Class Graf4Form
         bufferGrafico.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, ancho, 20)
         bufferGrafico.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, ancho - 1, alto - 1)
         bufferGrafico.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, ancho - 1, 20)
-        bufferGrafico.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, alto - 1, 20)
+        bufferGrafico.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, ancho - 1, 20)
 
         ' These two vertical lines at x = 90 and ancho - 10 bound the horizontal range the samples
         ' are mapped into.
@@ -180,6 +180,9 @@ Public Class Graf4Form
         End If
 
         bufferGrafico.Render()
+        bufferGrafico.Dispose()
+        FuenteLeyenda.Dispose()
+        FuenteValores.Dispose()
 
     End Sub
 

@@ -92,7 +92,7 @@ Public Class Graf5Form
         ' height.
         grafgraf.Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, ancho - 1, alto - 1)
         grafgraf.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), New PointF(0, 0 + 20), New PointF(ancho - 1, 20))
-        grafgraf.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), New PointF(100, 20), New PointF(alto - 1, 20))
+        grafgraf.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), New PointF(100, 20), New PointF(ancho - 1, 20))
 
         'Líneas Interiores negras
         grafgraf.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2.0F), New PointF(90, 22), New PointF(90, alto - 2))
@@ -167,6 +167,7 @@ Public Class Graf5Form
         End If
 
         grafgraf.Render()
+        grafgraf.Dispose() : fuenteLet.Dispose() : fuenteNum.Dispose()
     End Sub
 
 

@@ -75,6 +75,8 @@ Public Class InfoForm
         grafgraf.Graphics.DrawString("LHerreraC@instituto.example", fuente4, New SolidBrush(Color.FromArgb(230, 230, 0)), 250, 245)
 
         grafgraf.Render()
+        grafgraf.Dispose() : hatchIZQ.Dispose() : hatchIntegral.Dispose() : pbrush1.Dispose() : pbrush2.Dispose() : pbrush3.Dispose() : gpath.Dispose() : gpath1.Dispose() : gpath2.Dispose()
+        fuente1.Dispose() : fuente2.Dispose() : fuente3.Dispose() : fuente4.Dispose() : fuente5.Dispose() : fuente6.Dispose() : fuente7.Dispose()
     End Sub
 
 End Class

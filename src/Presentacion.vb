@@ -56,6 +56,9 @@ Public NotInheritable Class Presentacion
         Dim font2 As New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         ventana.Graphics.DrawString("Versión 1.0", font2, New SolidBrush(Color.White), 480, 258)
         ventana.Render()
+        ventana.Dispose()
+        brocha.Dispose() : brocha1.Dispose() : Camino.Dispose() : camino1.Dispose() : camino2.Dispose() : Path.Dispose() : Path1.Dispose() : Path2.Dispose()
+        Fuente1.Dispose() : Fuente2.Dispose() : font.Dispose() : font2.Dispose()
     End Sub
 
     Private Sub Presentacion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -108,10 +108,10 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J4_EditarCelda_DosPuntosOLetraDanErrorYVacianLaCelda()
+    Public Sub J4_EditarCelda_DosPuntosPuntoSoloOLetraDanErrorYVacianLaCelda()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
-                   For Each Malo As String In {"1.2.3", "7a"}
+                   For Each Malo As String In {"1.2.3", "7a", "."}
                        Ui.Avisa("Error", "Número Inválido")
                        Teclea(m, Malo)
                        Assert.Equal(";5;16", Fila(m, 0))
