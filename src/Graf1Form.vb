@@ -15,15 +15,14 @@ Public Class Graf1Form
         ' TipoResp 2 shows total speed and 3 shows turbulence alone. Other values leave the
         ' caption unchanged.
         If ResultTablasForm.TipoResp = 2 Then
-            Me.Text = "Gráfica VVT en el GL" & CStr(ResultTablasForm.ColSelec)
+            Me.Text = "Gráfica VVT en el GL" & ResultTablasForm.ColSelec
         ElseIf ResultTablasForm.TipoResp = 3 Then
-            Me.Text = "Gráfica VVTsT en el GL" & CStr(ResultTablasForm.ColSelec)
+            Me.Text = "Gráfica VVTsT en el GL" & ResultTablasForm.ColSelec
         End If
     End Sub
 
     Private Sub GrafPicBox_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GrafPicBox.Paint
         Dim i As Int32
-        Dim NumGL As Int32 = CInt(ARMAFormMdi.NumGLNumUpDwn.Value)
         Dim LadoH As Single = GrafPicBox.Height
         Dim LadoW As Single = GrafPicBox.Width
         Dim CurrentContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
@@ -35,18 +34,18 @@ Public Class Graf1Form
         G.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)
         G.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, 80, 180)
 
-        For i = 1 To CInt(LadoH / 10)
+        For i = 1 To LadoH / 10
             G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), 0, i * 10, LadoW, i * 10)
         Next
-        For i = 1 To CInt(LadoW / 10)
+        For i = 1 To LadoW / 10
             G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), i * 10, 0, i * 10, LadoH)
         Next
         ' Counting down from the bottom puts the major lines at y = 170, 120, 70, 20 for a 180 px
         ' box.
-        For i = CInt(LadoH / 10 - 1) To 1 Step -5
+        For i = LadoH / 10 - 1 To 1 Step -5
             G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), 0, i * 10, LadoW, i * 10)
         Next
-        For i = 1 To CInt(LadoW / 10) Step 5
+        For i = 1 To LadoW / 10 Step 5
             G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), i * 10, 0, i * 10, LadoH)
         Next
 
@@ -75,19 +74,18 @@ Public Class Graf1Form
         G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, LadoH - 2)
         G.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), LadoW - 10, 22, LadoW - 10, LadoH - 2)
 
-        Dim Fauna10 As System.Drawing.Font = New System.Drawing.Font("Arial Narrow", 10.5!, (System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic))
-        Dim Fauna11 As System.Drawing.Font = New System.Drawing.Font("Arial Narrow", 11.0!)
+        Dim FuenteTitulo As System.Drawing.Font = New System.Drawing.Font("Arial Narrow", 10.5!, (System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic))
+        Dim FuenteValores As System.Drawing.Font = New System.Drawing.Font("Arial Narrow", 11.0!)
         If TipoResp = 2 Then
             ' Text is centred vertically on y = 10 within the 20 px bar.
-            G.Graphics.DrawString("V. Vient. (m/s)", Fauna10, Brushes.Yellow, 2, 10 - Fauna10.Height / 2)
-            G.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & CStr(ColSelec) & "   (6000 Puntos)", Fauna10, Brushes.Yellow, 90, 10 - Fauna10.Height / 2)
+            G.Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, 10 - FuenteTitulo.Height / 2)
+            G.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, 10 - FuenteTitulo.Height / 2)
         ElseIf TipoResp = 3 Then
-            G.Graphics.DrawString("V. Vient. (m/s)", Fauna10, Brushes.Yellow, 2, 10 - Fauna10.Height / 2)
-            G.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & CStr(ColSelec) & "   (6000 Puntos)", Fauna10, Brushes.Yellow, 90, 10 - Fauna10.Height / 2)
+            G.Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, 10 - FuenteTitulo.Height / 2)
+            G.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, 10 - FuenteTitulo.Height / 2)
         End If
 
 
-        Dim ColSel As Int32 = ColSelec
         Dim GrafPen As Pen = Pens.DarkCyan
         Dim GPoint6000(5999) As Point
 
@@ -99,13 +97,13 @@ Public Class Graf1Form
                 ' equal to VelVientoTurbMAX at 30. For example, with mean 10 and max 2, a speed of
                 ' 11 plots at y = 65. The series is read from index 1, and the maximum must be
                 ' nonzero or the Point conversion fails.
-                GPoint6000(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColSel, i + 1) - ARMAFormMdi.VelVientoMedia(ColSel)) / ARMAFormMdi.VelVientoTurbMAX(ColSel)))
+                GPoint6000(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColSelec, i + 1) - ARMAFormMdi.VelVientoMedia(ColSelec)) / ARMAFormMdi.VelVientoTurbMAX(ColSelec)))
             Next
         ElseIf TipoResp = 3 Then
             For i = 0 To 5999
                 ' Same scale as above, but with no mean removed, so zero turbulence plots at y =
                 ' 100.
-                GPoint6000(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(ColSel, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColSel)))
+                GPoint6000(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(ColSelec, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec)))
             Next
         End If
         ' A tension of 0 joins the points with straight segments. For any other TipoResp the array
@@ -114,36 +112,36 @@ Public Class Graf1Form
 
         Dim StrAux As String
         If TipoResp = 2 Then
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel), 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - Fauna11.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec), 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - FuenteValores.Height / 2)
             ' Label heights match the curve scale: a value of mean + max*6/7 plots at y = 40 and
             ' mean + max*3/7 at y = 70. Each label is drawn 2 px above its line.
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel) + ARMAFormMdi.VelVientoTurbMAX(ColSel) * 6 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 38 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel) + ARMAFormMdi.VelVientoTurbMAX(ColSel) * 3 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 68 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel) - ARMAFormMdi.VelVientoTurbMAX(ColSel) * 3 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoMedia(ColSel) - ARMAFormMdi.VelVientoTurbMAX(ColSel) * 6 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - Fauna11.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 6 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 38 - FuenteValores.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 3 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 68 - FuenteValores.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 3 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - FuenteValores.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 6 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - FuenteValores.Height / 2)
         ElseIf TipoResp = 3 Then
             ' Turbulence alone is centred on zero, so the middle label is 0 rather than a mean.
-            StrAux = CStr(0)
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSel) * 6 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 38 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSel) * 3 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 68 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSel) * 3 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - Fauna11.Height / 2)
-            StrAux = CStr(Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSel) * 6 / 7, 3))
-            G.Graphics.DrawString(StrAux, Fauna11, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, Fauna11, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - Fauna11.Height / 2)
+            StrAux = 0
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - FuenteValores.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 6 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 38 - FuenteValores.Height / 2)
+            StrAux = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 3 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 68 - FuenteValores.Height / 2)
+            StrAux = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 3 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - FuenteValores.Height / 2)
+            StrAux = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 6 / 7, 3)
+            G.Graphics.DrawString(StrAux, FuenteValores, Brushes.Yellow, 38 - G.Graphics.MeasureString(StrAux, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - FuenteValores.Height / 2)
         End If
 
         G.Render()
         G.Dispose()
-        Fauna10.Dispose()
-        Fauna11.Dispose()
+        FuenteTitulo.Dispose()
+        FuenteValores.Dispose()
     End Sub
 
 End Class

@@ -22,40 +22,39 @@ Public Class Graf2Form
     End Sub
 
     Private Sub GrafPicBox_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GrafPicBox.Paint
-        Dim F0 As Integer = CInt(ARMAFormMdi.NumGLNumUpDwn.Value)
-        Dim L, C As Single, i, Linea As Integer
+        Dim alto, ancho As Single, i, Linea As Integer
 
-        L = GrafPicBox.Height
-        C = GrafPicBox.Width
+        alto = GrafPicBox.Height
+        ancho = GrafPicBox.Width
 
-        Dim BufferSobre As BufferedGraphicsContext = BufferedGraphicsManager.Current
+        Dim contexto As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Everything is drawn into an off-screen buffer and shown in one step by Render, so the
         ' chart does not flicker while the grid and curve are built up.
-        Dim BufferColor As BufferedGraphics = BufferSobre.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
+        Dim bufferGrafico As BufferedGraphics = contexto.Allocate(e.Graphics, GrafPicBox.ClientRectangle)
 
-        With BufferColor
+        With bufferGrafico
             .Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             .Graphics.FillRectangle(New SolidBrush(Color.FromArgb(230, 230, 230)), Me.ClientRectangle)
 
             ' Dark label column, 80 px wide, that holds the axis values drawn at x = 38.
             .Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, 80, 180)
 
-            For Linea = 1 To CInt(L / 10)
-                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), 0, CSng(Linea * 10), C, CSng(Linea * 10))
+            For Linea = 1 To alto / 10
+                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), 0, Linea * 10, ancho, Linea * 10)
             Next
 
-            For Linea = 1 To CInt(C / 10)
-                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), CSng(Linea * 10), 0, CSng(Linea * 10), L)
+            For Linea = 1 To ancho / 10
+                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), Linea * 10, 0, Linea * 10, alto)
             Next
 
             ' The lighter major lines count down from the bottom edge. With a height of 180 they
             ' fall at 170, 120, 70 and 20.
-            For Linea = CInt(L / 10 - 1) To 1 Step -5
-                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), 0, CSng(Linea * 10), C, CSng(Linea * 10))
+            For Linea = alto / 10 - 1 To 1 Step -5
+                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), 0, Linea * 10, ancho, Linea * 10)
             Next
 
-            For Linea = 1 To CInt(C / 10) Step 5
-                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), CSng(Linea * 10), 0, CSng(Linea * 10), L)
+            For Linea = 1 To ancho / 10 Step 5
+                .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), Linea * 10, 0, Linea * 10, alto)
             Next
 
             For Linea = 1 To 18
@@ -76,29 +75,28 @@ Public Class Graf2Form
             Next
 
             ' Drawn after the grid so the title band covers it.
-            .Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, C, 20)
+            .Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, ancho, 20)
 
-            .Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, C - 1, L - 1)
-            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, C - 1, 20)
-            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, C - 1, 20)
-            ' The axes at x = 90 and C - 10 frame the plot; 90 is also the x offset of the first
+            .Graphics.DrawRectangle(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 0, ancho - 1, alto - 1)
+            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(39, 45, 56))), 0, 20, ancho - 1, 20)
+            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(71, 78, 98))), 100, 20, ancho - 1, 20)
+            ' The axes at x = 90 and ancho - 10 frame the plot; 90 is also the x offset of the first
             ' sample.
-            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, L - 2)
-            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), C - 10, 22, C - 10, L - 2)
+            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, alto - 2)
+            .Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), ancho - 10, 22, ancho - 10, alto - 2)
 
-            Dim Codigo As String
+            Dim Valor As String
             Dim FuenteTitulo As New Font("Arial Narrow", 10.5, FontStyle.Bold Or FontStyle.Italic)
             Dim FuenteEjes As New Font("Arial Narrow", 11)
 
             If TipoResp = 2 Then
-                .Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, CSng(10 - (FuenteTitulo.Height / 2)))
-                .Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, CSng(10 - (FuenteTitulo.Height / 2)))
+                .Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, 10 - (FuenteTitulo.Height / 2))
+                .Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, 10 - (FuenteTitulo.Height / 2))
             ElseIf TipoResp = 3 Then
-                .Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, CSng(10 - (FuenteTitulo.Height / 2)))
-                .Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, CSng(10 - (FuenteTitulo.Height / 2)))
+                .Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, 10 - (FuenteTitulo.Height / 2))
+                .Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, 10 - (FuenteTitulo.Height / 2))
             End If
 
-            Dim CorrecionGL As Integer = ColSelec
             Dim Lapiz As Pen = System.Drawing.Pens.DarkCyan
 
             ' The samples are read from index 1 to 6000, so point i takes sample i + 1.
@@ -107,11 +105,11 @@ Public Class Graf2Form
                 For i = 0 To 5999
                     ' x = 0.14·i + 90 spreads the 6000 samples from 90 to about 930. y puts the
                     ' mean at 100, and a deviation of ±max lands at 30 or 170.
-                    Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(CorrecionGL, i + 1) - ARMAFormMdi.VelVientoMedia(CorrecionGL)) / ARMAFormMdi.VelVientoTurbMAX(CorrecionGL)))
+                    Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColSelec, i + 1) - ARMAFormMdi.VelVientoMedia(ColSelec)) / ARMAFormMdi.VelVientoTurbMAX(ColSelec)))
                 Next
             ElseIf TipoResp = 3 Then
                 For i = 0 To 5999
-                    Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(CorrecionGL, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(CorrecionGL)))
+                    Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(ColSelec, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec)))
                 Next
             End If
 
@@ -123,39 +121,39 @@ Public Class Graf2Form
                 ' Labels sit at 0, ±3/7 and ±6/7 of the maximum because 70·3/7 = 30 and 70·6/7 =
                 ' 60 px match the grid lines. For example, mean 10 and max 3.5 give 13 at the top
                 ' label.
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoMedia(CorrecionGL), 3)
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec), 3)
                 ' Each label is centred on x = 38 using its measured width, and placed 2 px above
                 ' its grid line.
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(98 - (FuenteEjes.Height / 2)))
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 98 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoMedia(CorrecionGL) + ARMAFormMdi.VelVientoTurbMAX(CorrecionGL) * (6 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(38 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (6 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 38 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoMedia(CorrecionGL) + ARMAFormMdi.VelVientoTurbMAX(CorrecionGL) * (3 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(68 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (3 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 68 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoMedia(CorrecionGL) - ARMAFormMdi.VelVientoTurbMAX(CorrecionGL) * (3 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(128 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (3 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 128 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoMedia(CorrecionGL) - ARMAFormMdi.VelVientoTurbMAX(CorrecionGL) * (6 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(158 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (6 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 158 - (FuenteEjes.Height / 2))
             ElseIf TipoResp = 3 Then
                 ' Turbulence alone is plotted around zero, so the middle label is 0 rather than
                 ' the mean.
-                Codigo = 0
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(98 - (FuenteEjes.Height / 2)))
+                Valor = 0
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 98 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(CorrecionGL) * (6 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(38 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (6 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 38 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(CorrecionGL) * (3 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(68 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (3 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 68 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(CorrecionGL) * (3 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(128 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (3 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 128 - (FuenteEjes.Height / 2))
 
-                Codigo = System.Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(CorrecionGL) * (6 / 7), 3)
-                .Graphics.DrawString(Codigo, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Codigo, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), CSng(158 - (FuenteEjes.Height / 2)))
+                Valor = System.Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (6 / 7), 3)
+                .Graphics.DrawString(Valor, FuenteEjes, Brushes.Yellow, 38 - (.Graphics.MeasureString(Valor, FuenteEjes, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2), 158 - (FuenteEjes.Height / 2))
             End If
 
             .Render()

@@ -32,7 +32,6 @@ Public Class Graf3Form
     Private Sub GrafPicBox_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GrafPicBox.Paint
 
         Dim i As Integer
-        Dim num_GL As Integer = CInt(ARMAFormMdi.NumGLNumUpDwn.Value)
         Dim alto As Single = GrafPicBox.Height
         Dim ancho As Single = GrafPicBox.Width
 
@@ -51,17 +50,17 @@ Public Class Graf3Form
         ' GrafPicBox.
         grafs.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(61, 68, 88)), 0, 0, 80, 180)           'del fondo
 
-        For i = 1 To CInt(alto / 10)
+        For i = 1 To alto / 10
             grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), 0, i * 10, ancho, i * 10)      'minigrid horizontal
         Next
-        For i = 1 To CInt(ancho / 10)
+        For i = 1 To ancho / 10
             grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(235, 235, 235))), i * 10, 0, i * 10, alto)        'minigrid vertical
         Next
 
-        For i = CInt(alto / 10 - 1) To 1 Step -5
+        For i = alto / 10 - 1 To 1 Step -5
             grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), 0, i * 10, ancho, i * 10)      'grid horizontal
         Next
-        For i = 1 To CInt(ancho / 10) Step 5
+        For i = 1 To ancho / 10 Step 5
             grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(242, 242, 242))), i * 10, 0, i * 10, alto)        'grid vertical
         Next
 
@@ -92,19 +91,18 @@ Public Class Graf3Form
         grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), 90, 22, 90, alto - 2)
         grafs.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(61, 68, 88)), 2), ancho - 10, 22, ancho - 10, alto - 2)
 
-        Dim fontArmaN_i10_b_2 As New Font("Arial Narrow", 10.5, FontStyle.Bold Or FontStyle.Italic)
-        Dim FontArmaN_11 As New Font("Arial Narrow", 11)
+        Dim FuenteTitulo As New Font("Arial Narrow", 10.5, FontStyle.Bold Or FontStyle.Italic)
+        Dim FuenteValores As New Font("Arial Narrow", 11)
         If TipoResp = 2 Then
             ' Subtracting half the font height centres the text in the 20-pixel title bar.
-            grafs.Graphics.DrawString("V. Vient. (m/s)", fontArmaN_i10_b_2, Brushes.Yellow, 2, CSng(10 - fontArmaN_i10_b_2.Height / 2))
-            grafs.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", fontArmaN_i10_b_2, Brushes.Yellow, 90, CSng(10 - fontArmaN_i10_b_2.Height / 2))
+            grafs.Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, 10 - FuenteTitulo.Height / 2)
+            grafs.Graphics.DrawString("Velocidades de Viento Turbulento en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, 10 - FuenteTitulo.Height / 2)
         ElseIf TipoResp = 3 Then
-            grafs.Graphics.DrawString("V. Vient. (m/s)", fontArmaN_i10_b_2, Brushes.Yellow, 2, CSng(10 - fontArmaN_i10_b_2.Height / 2))
-            grafs.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", fontArmaN_i10_b_2, Brushes.Yellow, 90, CSng(10 - fontArmaN_i10_b_2.Height / 2))
+            grafs.Graphics.DrawString("V. Vient. (m/s)", FuenteTitulo, Brushes.Yellow, 2, 10 - FuenteTitulo.Height / 2)
+            grafs.Graphics.DrawString("Velocidades de Viento Turbulento, sólo Turbulencia, en el GL " & ColSelec & "   (6000 Puntos)", FuenteTitulo, Brushes.Yellow, 90, 10 - FuenteTitulo.Height / 2)
         End If
 
-        Dim num_columnas As Integer = ColSelec                                       'la columna (Grado de Libertad) a analizar
-        Dim LapiDU As Pen = Pens.DarkCyan
+        Dim Lapiz As Pen = Pens.DarkCyan
         ' The series arrays are read at i + 1, so samples 1 to 6000 fill indexes 0 to 5999.
         Dim Puntos(5999) As Point                                                                   'hay 6000 puntos para cada gráfica
 
@@ -113,53 +111,53 @@ Public Class Graf3Form
                 ' A deviation of +max from the mean lands at y = 30, zero at y = 100 and -max at y
                 ' = 170. A zero maximum gives an infinite or NaN ratio, and converting that to
                 ' Integer throws OverflowException.
-                Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(num_columnas, i + 1) - ARMAFormMdi.VelVientoMedia(num_columnas)) / ARMAFormMdi.VelVientoTurbMAX(num_columnas)))
+                Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColSelec, i + 1) - ARMAFormMdi.VelVientoMedia(ColSelec)) / ARMAFormMdi.VelVientoTurbMAX(ColSelec)))
             Next
         ElseIf TipoResp = 3 Then
             For i = 0 To 5999
                 ' The turbulence is not offset by a mean, so zero sits at y = 100, where the "0"
                 ' label goes.
-                Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(num_columnas, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(num_columnas)))
+                Puntos(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(ColSelec, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec)))
             Next
         End If
 
         ' A tension of 0 joins the points with straight segments.
-        grafs.Graphics.DrawCurve(LapiDU, Puntos, 0)                                                                'dibuja la función
+        grafs.Graphics.DrawCurve(Lapiz, Puntos, 0)                                                                'dibuja la función
 
 
         Dim textoV As String                                                                            'dará los distintos Valores de la Gráfica
         If TipoResp = 2 Then
-            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas), 3)
+            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec), 3)
             ' The label is centred on x = 38 and drawn 2 pixels above the curve height of its
             ' value.
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(98 - FontArmaN_11.Height / 2))
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - FuenteValores.Height / 2)
             ' Value at 6/7 of the maximum above the mean, e.g. mean 10 and maximum 3.5 give 13,
             ' which the curve draws at y = 40.
-            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas) + ARMAFormMdi.VelVientoTurbMAX(num_columnas) * 6 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(38 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas) + ARMAFormMdi.VelVientoTurbMAX(num_columnas) * 3 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(68 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas) - ARMAFormMdi.VelVientoTurbMAX(num_columnas) * 3 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(128 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(num_columnas) - ARMAFormMdi.VelVientoTurbMAX(num_columnas) * 6 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(158 - FontArmaN_11.Height / 2))
+            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 6 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 38 - FuenteValores.Height / 2)
+            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 3 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 68 - FuenteValores.Height / 2)
+            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 3 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - FuenteValores.Height / 2)
+            textoV = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * 6 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - FuenteValores.Height / 2)
         ElseIf TipoResp = 3 Then
-            textoV = CStr(0)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(98 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(num_columnas) * 6 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(38 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(num_columnas) * 3 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(68 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(num_columnas) * 3 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(128 - FontArmaN_11.Height / 2))
-            textoV = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(num_columnas) * 6 / 7, 3)
-            grafs.Graphics.DrawString(textoV, FontArmaN_11, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FontArmaN_11, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, CSng(158 - FontArmaN_11.Height / 2))
+            textoV = 0
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 98 - FuenteValores.Height / 2)
+            textoV = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 6 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 38 - FuenteValores.Height / 2)
+            textoV = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 3 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 68 - FuenteValores.Height / 2)
+            textoV = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 3 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 128 - FuenteValores.Height / 2)
+            textoV = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * 6 / 7, 3)
+            grafs.Graphics.DrawString(textoV, FuenteValores, Brushes.Yellow, 38 - grafs.Graphics.MeasureString(textoV, FuenteValores, Integer.MaxValue, StringFormat.GenericTypographic).Width / 2, 158 - FuenteValores.Height / 2)
         End If
 
         grafs.Render()
         grafs.Dispose()
-        fontArmaN_i10_b_2.Dispose()
-        FontArmaN_11.Dispose()
+        FuenteTitulo.Dispose()
+        FuenteValores.Dispose()
 
     End Sub
 

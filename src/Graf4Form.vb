@@ -22,7 +22,6 @@ Public Class Graf4Form
 
     Private Sub GrafPicBox_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles GrafPicBox.Paint
 
-        Dim NumGL As Integer = ARMAFormMdi.NumGLNumUpDwn.Value
         Dim alto As Single = GrafPicBox.Height
         Dim ancho As Single = GrafPicBox.Width
         Dim contexto As BufferedGraphicsContext = BufferedGraphicsManager.Current
@@ -98,7 +97,6 @@ Public Class Graf4Form
                                               "   (6000 Puntos)", FuenteLeyenda, Brushes.Yellow, 90, 10 - (FuenteLeyenda.Height / 2))
         End If
 
-        Dim Col As Integer = ColSelec
         Dim LapizPerfil As Pen = Pens.DarkCyan
         Dim puntos(5999) As Point
 
@@ -111,13 +109,13 @@ Public Class Graf4Form
                 ' negative at y = 170. The data arrays are read from index 1, hence i2 + 1. A zero
                 ' maximum gives an infinite or NaN quotient, and the Integer conversion for Point
                 ' then throws.
-                puntos(i2) = New Point(0.14 * i2 + 90, 100 - (70 * ((ARMAFormMdi.VelVientoTurb(Col, i2 + 1) - ARMAFormMdi.VelVientoMedia(Col)) / ARMAFormMdi.VelVientoTurbMAX(Col))))
+                puntos(i2) = New Point(0.14 * i2 + 90, 100 - (70 * ((ARMAFormMdi.VelVientoTurb(ColSelec, i2 + 1) - ARMAFormMdi.VelVientoMedia(ColSelec)) / ARMAFormMdi.VelVientoTurbMAX(ColSelec))))
             Next
         ElseIf TipoResp = 3 Then
             For i3 As Integer = 0 To 5999
                 ' Same mapping as above, but there is no mean to subtract because this series is
                 ' already centred on zero.
-                puntos(i3) = New Point(0.14 * i3 + 90, 100 - (70 * (ARMAFormMdi.VelVientoSoloTurb(Col, i3 + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(Col))))
+                puntos(i3) = New Point(0.14 * i3 + 90, 100 - (70 * (ARMAFormMdi.VelVientoSoloTurb(ColSelec, i3 + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec))))
             Next
         End If
 
@@ -128,7 +126,7 @@ Public Class Graf4Form
 
         If TipoResp = 2 Then
 
-            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(Col), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec), 3)
             ' Each label is centred on x = 38 inside the 80-pixel left strip by subtracting half
             ' its measured width.
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
@@ -137,19 +135,19 @@ Public Class Graf4Form
             ' Label rows sit 2 pixels above the curve's own scale. For example, mean + 6/7 of the
             ' maximum maps to y = 100 - 70*(6/7) = 40 and is labelled at 38. With a maximum of 3.5
             ' that label reads mean + 3.0.
-            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(Col) + (ARMAFormMdi.VelVientoTurbMAX(Col) * (6 / 7)), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + (ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (6 / 7)), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 38 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(Col) + (ARMAFormMdi.VelVientoTurbMAX(Col) * (3 / 7)), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + (ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (3 / 7)), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 68 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(Col) - (ARMAFormMdi.VelVientoTurbMAX(Col) * (3 / 7)), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - (ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (3 / 7)), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 128 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(Col) - (ARMAFormMdi.VelVientoTurbMAX(Col) * (6 / 7)), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - (ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (6 / 7)), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 158 - (FuenteValores.Height / 2))
 
@@ -157,23 +155,23 @@ Public Class Graf4Form
 
             ' The turbulence-only series is centred on zero, so the middle row is always labelled
             ' 0.
-            StrValores = CStr(0)
+            StrValores = 0
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 98 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(Col) * (6 / 7), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (6 / 7), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 38 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(Col) * (3 / 7), 3)
+            StrValores = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (3 / 7), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 68 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(-(ARMAFormMdi.VelVientoSoloTurbMAX(Col) * (3 / 7)), 3)
+            StrValores = Math.Round(-(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (3 / 7)), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 128 - (FuenteValores.Height / 2))
 
-            StrValores = Math.Round(-(ARMAFormMdi.VelVientoSoloTurbMAX(Col) * (6 / 7)), 3)
+            StrValores = Math.Round(-(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (6 / 7)), 3)
             bufferGrafico.Graphics.DrawString(StrValores, FuenteValores, Brushes.Yellow, 38 - _
                 (bufferGrafico.Graphics.MeasureString(StrValores, FuenteValores, Int32.MaxValue, StringFormat.GenericTypographic).Width / 2), 158 - (FuenteValores.Height / 2))
 

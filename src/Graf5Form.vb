@@ -28,7 +28,6 @@ Public Class Graf5Form
 
     Private Sub GrafPicBox_Paint(sender As Object, e As PaintEventArgs) Handles GrafPicBox.Paint
         Dim i As Integer
-        Dim circunf As Integer = Convert.ToInt32(ARMAFormMdi.NumGLNumUpDwn.Value)
         Dim alto, ancho As Single
         alto = GrafPicBox.Height : ancho = GrafPicBox.Width
 
@@ -114,55 +113,55 @@ Public Class Graf5Form
         End If
 
         'Aquí está la curva
-        Dim ColX As Integer = ColSelec : Dim arialPen As Pen = Pens.DarkCyan : Dim Curva(5999) As Point
+        Dim Lapiz As Pen = Pens.DarkCyan : Dim Curva(5999) As Point
 
         If TipoResp = 2 Then
             For i = 0 To 5999
                 ' The time index is i + 1, so samples 1 to 6000 are read. For x, i = 0 gives 90
                 ' and i = 5999 gives 930. For y, a deviation of 0 gives 100, +max gives 30 and
-                ' -max gives 170. VelVientoTurbMAX must be nonzero, or CInt throws on an infinite
-                ' or NaN value.
-                Curva(i) = New Point(CInt(0.14 * i + 90), CInt(100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColX, i + 1) - ARMAFormMdi.VelVientoMedia(ColX)) / ARMAFormMdi.VelVientoTurbMAX(ColX))))
+                ' -max gives 170. VelVientoTurbMAX must be nonzero, or the Integer conversion
+                ' throws on an infinite or NaN value.
+                Curva(i) = New Point(0.14 * i + 90, 100 - 70 * ((ARMAFormMdi.VelVientoTurb(ColSelec, i + 1) - ARMAFormMdi.VelVientoMedia(ColSelec)) / ARMAFormMdi.VelVientoTurbMAX(ColSelec)))
             Next
         ElseIf TipoResp = 3 Then
             For i = 0 To 5999
                 ' The value is used as stored, with no mean subtracted, so the 0 line sits at y =
                 ' 100.
-                Curva(i) = New Point(CInt(0.14 * i + 90), CInt(100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(ColX, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColX))))
+                Curva(i) = New Point(0.14 * i + 90, 100 - 70 * (ARMAFormMdi.VelVientoSoloTurb(ColSelec, i + 1) / ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec)))
             Next
         End If
 
         ' A tension of 0 joins the points with straight segments.
-        grafgraf.Graphics.DrawCurve(arialPen, Curva, 0.0F)
+        grafgraf.Graphics.DrawCurve(Lapiz, Curva, 0.0F)
         Dim unidadSizeF As SizeF, Valor As String
 
         If TipoResp = 2 Then
             ' Valor is a String, so the rounded Double is converted to text. For example, 12.3456
             ' becomes "12.346".
-            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec), 3)
             ' A label drawn at 38 - width / 2 is centred at x = 38 in the left band. Each label
             ' sits 2 px above its grid row. For example, 6/7 of max maps to 100 - 60 = 40, so that
             ' label is drawn at 38.
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(98 - fuenteNum.Height / 2))
-            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX) + ARMAFormMdi.VelVientoTurbMAX(ColX) * (6 / 7), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (6 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(38 - fuenteNum.Height / 2))
-            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX) + ARMAFormMdi.VelVientoTurbMAX(ColX) * (3 / 7), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) + ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (3 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(68 - fuenteNum.Height / 2))
-            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX) - ARMAFormMdi.VelVientoTurbMAX(ColX) * (3 / 7), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (3 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(128 - fuenteNum.Height / 2))
-            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColX) - ARMAFormMdi.VelVientoTurbMAX(ColX) * (6 / 7), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoMedia(ColSelec) - ARMAFormMdi.VelVientoTurbMAX(ColSelec) * (6 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(158 - fuenteNum.Height / 2))
         ElseIf TipoResp = 3 Then
             Valor = 0
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(98 - fuenteNum.Height / 2))
 
-            Valor = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColX) * (6 / 7), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (6 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(38 - fuenteNum.Height / 2))
-            Valor = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColX) * (3 / 7), 3)
+            Valor = Math.Round(ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (3 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(68 - fuenteNum.Height / 2))
-            Valor = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColX) * (3 / 7), 3)
+            Valor = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (3 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(128 - fuenteNum.Height / 2))
-            Valor = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColX) * (6 / 7), 3)
+            Valor = Math.Round(-ARMAFormMdi.VelVientoSoloTurbMAX(ColSelec) * (6 / 7), 3)
             unidadSizeF = grafgraf.Graphics.MeasureString(Valor, fuenteNum, Integer.MaxValue, StringFormat.GenericTypographic) : grafgraf.Graphics.DrawString(Valor, fuenteNum, Brushes.Yellow, 38.0! - unidadSizeF.Width / 2, CSng(158 - fuenteNum.Height / 2))
         End If
 
