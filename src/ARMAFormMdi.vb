@@ -3,7 +3,7 @@ Imports Matrix
 
 Public Class ARMAFormMdi
     Public R, C As Integer
-    Public NumGLUpDown As Integer
+    Public NumGLAnterior As Integer
     ''' <summary>
     ''' These are filled by SubARMA and are 1-based. VelVientoMedia(i) is point i's mean speed. The
     ''' series arrays are indexed (point, sample) with samples 1 to hw. SubRefValoresMaximos fills
@@ -91,10 +91,10 @@ Public Class ARMAFormMdi
         Dim Vm(GL) As Single
         Dim x(GL) As Single
         Dim y(GL) As Single
-        Dim Vmax As Single
+        Dim xmax As Single
         Dim ymax As Single
         ' Every cell is read with ToString, so no cell may hold Nothing; ValueChanged and
-        ' CellEndEdit store "" for empty cells. Vmax holds the largest x, not a speed.
+        ' CellEndEdit store "" for empty cells.
         For i = 1 To GL
             If PropDatGrdView.Rows(i - 1).Cells(0).Value.ToString = "" Then
                 x(i) = 0
@@ -108,8 +108,8 @@ Public Class ARMAFormMdi
                 Vm(i) = 0
             Else : Vm(i) = PropDatGrdView.Rows(i - 1).Cells(2).Value
             End If
-            If Vmax < x(i) Then
-                Vmax = x(i)
+            If xmax < x(i) Then
+                xmax = x(i)
             End If
             If ymax < y(i) Then
                 ymax = y(i)
@@ -117,8 +117,8 @@ Public Class ARMAFormMdi
         Next i
         ' A zero maximum, from all-zero or negative values, is replaced by 1 to avoid dividing by
         ' zero.
-        If Vmax = 0 Then
-            Vmax = 1
+        If xmax = 0 Then
+            xmax = 1
         End If
         If ymax = 0 Then
             ymax = 1
@@ -129,10 +129,10 @@ Public Class ARMAFormMdi
         ' starts at 4 + 644 * 0.88, about 570.7.
         For i = 1 To GL
             ' Dibuja los puntos a analizar
-            bufferedGraphics.Graphics.FillEllipse(PointBrush, CSng(4 + w * 0.88 * (x(i) / Vmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
+            bufferedGraphics.Graphics.FillEllipse(PointBrush, CSng(4 + w * 0.88 * (x(i) / xmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
             ' Dibuja los datos de Vm(x,y) de cada punto a analizar
-            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
-            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, PointBrush, 14 + w * 0.88 * (x(i) / xmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, PointBrush, 14 + w * 0.88 * (x(i) / xmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
         Next i
         bufferedGraphics.Render()
         bufferedGraphics.Dispose()
@@ -165,16 +165,16 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
         End If
     End Sub
     ''' <summary>
-    ''' NumGLUpDown holds the previous count, so DiffGL is the number of rows to add or remove. It
+    ''' NumGLAnterior holds the previous count, so DiffGL is the number of rows to add or remove. It
     ''' must be updated only after the rows change.
     ''' </summary>
     Private Sub NumGLNumUpDwn_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumGLNumUpDwn.ValueChanged
-        Dim DiffGL As Integer = NumGLNumUpDwn.Value - NumGLUpDown
+        Dim DiffGL As Integer = NumGLNumUpDwn.Value - NumGLAnterior
         If DiffGL = 0 Then
         ElseIf DiffGL > 0 Then
             PropDatGrdView.Rows.Add(DiffGL)
             ' New rows get "" so that later ToString calls on their cells do not fail.
-            For i As Integer = NumGLUpDown To CInt(NumGLNumUpDwn.Value) - 1
+            For i As Integer = NumGLAnterior To NumGLNumUpDwn.Value - 1
                 PropDatGrdView.Rows(i).Cells(0).Value = ""
                 PropDatGrdView.Rows(i).Cells(1).Value = ""
                 PropDatGrdView.Rows(i).Cells(2).Value = ""
@@ -187,7 +187,7 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
             Next i
         End If
         NoGLLabel.Text = (NumGLNumUpDwn.Value).ToString
-        NumGLUpDown = NumGLNumUpDwn.Value
+        NumGLAnterior = NumGLNumUpDwn.Value
         DibujaPuntos()
         ' The grid no longer matches a loaded file.
         ArchivoLabel.Text = "Ninguno"
@@ -253,9 +253,8 @@ AA:     x = InputBox("Introduzca el Nombre o Título del Proyecto", "Título del
     Private Sub CargarArchivotxtToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CargarArchivotxtToolStripMenuItem.Click
         On Error GoTo RevisionArchivoTexto
         Dim ArchivoTexto, TextoArchivo, VarInputBox As String
-        Dim m As Integer = NumGLNumUpDwn.Value
-        Dim i, n, openfile As Integer
-        Dim Caracteres() As String
+        Dim i, n, NumPuntos As Integer
+        Dim Lineas() As String
         With CargarArchivoOpenFD
             .Title = "Abrir documento"
             ' Clearing the name first lets a cancelled dialog be detected below.
@@ -283,30 +282,30 @@ w1:     VarInputBox = InputBox(message, title, defaultvalue)
             GoTo w1
         End If
         n = CInt(VarInputBox)
-        Caracteres = Split(TextoArchivo, vbCrLf)
+        Lineas = Split(TextoArchivo, vbCrLf)
         ' Assumes the text ends with CRLF, leaving one empty last element. With 3 header lines and
         ' 5 data lines, Split gives 9 elements and 9 - 4 = 5 points.
-        openfile = Caracteres.Length - (n + 1)
+        NumPuntos = Lineas.Length - (n + 1)
         ' Resets to two blank rows so the rows added by the new count start empty.
         NuevoToolStripMenuItem_Click(sender, e)
         ' The count must be within the control's range of 2 to 200, or setting it raises an error
         ' that jumps to RevisionArchivoTexto.
-        NumGLNumUpDwn.Value = openfile
-        Dim Caract As String()
-        For i = 0 To openfile - 1
-            Caract = Split(Caracteres(i + n), vbTab)
-            If IsNumeric(Caract(0)) Then
+        NumGLNumUpDwn.Value = NumPuntos
+        Dim Campos As String()
+        For i = 0 To NumPuntos - 1
+            Campos = Split(Lineas(i + n), vbTab)
+            If IsNumeric(Campos(0)) Then
             Else : GoTo RevisionArchivoTexto
             End If
-            If IsNumeric(Caract(1)) Then
+            If IsNumeric(Campos(1)) Then
             Else : GoTo RevisionArchivoTexto
             End If
-            If IsNumeric(Caract(2)) Then
+            If IsNumeric(Campos(2)) Then
             Else : GoTo RevisionArchivoTexto
             End If
-            PropDatGrdView.Rows(i).Cells(0).Value = Caract(0)
-            PropDatGrdView.Rows(i).Cells(1).Value = Caract(1)
-            PropDatGrdView.Rows(i).Cells(2).Value = Caract(2)
+            PropDatGrdView.Rows(i).Cells(0).Value = Campos(0)
+            PropDatGrdView.Rows(i).Cells(1).Value = Campos(1)
+            PropDatGrdView.Rows(i).Cells(2).Value = Campos(2)
         Next i
         PropDatGrdView.Focus()
         DibujaPuntos()
@@ -324,9 +323,8 @@ RevisionArchivoTexto:
     Private Sub CargarArchivotxtToolStripBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CargarArchivotxtToolStripBtn.Click
         On Error GoTo RevisionArchivoTexto
         Dim ArchivoTexto, TextoArchivo, VarInputBox As String
-        Dim m As Integer = NumGLNumUpDwn.Value
-        Dim i, n, openfile As Integer
-        Dim Caracteres() As String
+        Dim i, n, NumPuntos As Integer
+        Dim Lineas() As String
         With CargarArchivoOpenFD
             .Title = "Abrir documento"
             .FileName = ""
@@ -352,25 +350,25 @@ w1:     VarInputBox = InputBox(message, title, defaultvalue)
             GoTo w1
         End If
         n = CInt(VarInputBox)
-        Caracteres = Split(TextoArchivo, vbCrLf)
-        openfile = Caracteres.Length - (n + 1)
+        Lineas = Split(TextoArchivo, vbCrLf)
+        NumPuntos = Lineas.Length - (n + 1)
         NuevoToolStripMenuItem_Click(sender, e)
-        NumGLNumUpDwn.Value = openfile
-        Dim Caract As String()
-        For i = 0 To openfile - 1
-            Caract = Split(Caracteres(i + n), vbTab)
-            If IsNumeric(Caract(0)) Then
+        NumGLNumUpDwn.Value = NumPuntos
+        Dim Campos As String()
+        For i = 0 To NumPuntos - 1
+            Campos = Split(Lineas(i + n), vbTab)
+            If IsNumeric(Campos(0)) Then
             Else : GoTo RevisionArchivoTexto
             End If
-            If IsNumeric(Caract(1)) Then
+            If IsNumeric(Campos(1)) Then
             Else : GoTo RevisionArchivoTexto
             End If
-            If IsNumeric(Caract(2)) Then
+            If IsNumeric(Campos(2)) Then
             Else : GoTo RevisionArchivoTexto
             End If
-            PropDatGrdView.Rows(i).Cells(0).Value = Caract(0)
-            PropDatGrdView.Rows(i).Cells(1).Value = Caract(1)
-            PropDatGrdView.Rows(i).Cells(2).Value = Caract(2)
+            PropDatGrdView.Rows(i).Cells(0).Value = Campos(0)
+            PropDatGrdView.Rows(i).Cells(1).Value = Campos(1)
+            PropDatGrdView.Rows(i).Cells(2).Value = Campos(2)
         Next i
         PropDatGrdView.Focus()
         DibujaPuntos()
@@ -445,8 +443,8 @@ CeldasVacias:
     ''' Re-enables the input controls and disables the result actions.
     ''' </summary>
     Private Sub DesbloqToolStrBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesbloqToolStrBtn.Click
-        Dim MsgBoxResult As DialogResult = MessageBox.Show("Se borrarán los cálculos realizados", "Desbloquear controles", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
-        If MsgBoxResult = DialogResult.OK Then
+        Dim Respuesta As DialogResult = MessageBox.Show("Se borrarán los cálculos realizados", "Desbloquear controles", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+        If Respuesta = DialogResult.OK Then
             ResultNumModeloToolStrBtn.Enabled = False
             DesbloqToolStrBtn.Enabled = False
             GuardarToolStrBtn.Enabled = False
@@ -975,7 +973,7 @@ CeldasVacias:
         Dim Vm(GL) As Single
         Dim x(GL) As Single
         Dim y(GL) As Single
-        Dim Vmax As Single
+        Dim xmax As Single
         Dim ymax As Single
         For i = 1 To GL
             If PropDatGrdView.Rows(i - 1).Cells(0).Value.ToString = "" Then
@@ -990,24 +988,24 @@ CeldasVacias:
                 Vm(i) = 0
             Else : Vm(i) = PropDatGrdView.Rows(i - 1).Cells(2).Value
             End If
-            If Vmax < x(i) Then
-                Vmax = x(i)
+            If xmax < x(i) Then
+                xmax = x(i)
             End If
             If ymax < y(i) Then
                 ymax = y(i)
             End If
         Next i
-        If Vmax = 0 Then
-            Vmax = 1
+        If xmax = 0 Then
+            xmax = 1
         End If
         If ymax = 0 Then
             ymax = 1
         End If
         Dim Font3 As Font = New Font("Arial Narrow", 10, FontStyle.Bold)
         For i = 1 To GL
-            bufferedGraphics.Graphics.FillEllipse(PointBrush, CSng(4 + w * 0.88 * (x(i) / Vmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
-            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
-            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, PointBrush, 14 + w * 0.88 * (x(i) / Vmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.FillEllipse(PointBrush, CSng(4 + w * 0.88 * (x(i) / xmax)), CSng(h - 16 - h * 0.88 * (y(i) / ymax)), 12, 12)
+            bufferedGraphics.Graphics.DrawString("Vm = " & Vm(i), Font3, PointBrush, 14 + w * 0.88 * (x(i) / xmax), h - 14 - Font3.Height - h * 0.88 * (y(i) / ymax))
+            bufferedGraphics.Graphics.DrawString("(" & x(i) & ", " & y(i) & ")", Font3, PointBrush, 14 + w * 0.88 * (x(i) / xmax), h - 14 - 2 * Font3.Height - h * 0.88 * (y(i) / ymax))
         Next i
         bufferedGraphics.Render()
         bufferedGraphics.Dispose() : picGraphics.Dispose()
