@@ -26,7 +26,6 @@ Public Class ArchivoTexto
     End Sub
 
     Private Sub ExpArchTxtToolStrBtn_Click(sender As Object, e As EventArgs) Handles ExpArchTxtToolStrBtn.Click
-        Dim ArchivoGuardExUsu As Boolean = True
         ' An empty box means no report has been generated, so the save dialog is never shown.
         If ArchivoRichTxtBox.TextLength < 1 Then Exit Sub
         With ArchivoTextoSaveFileDialog

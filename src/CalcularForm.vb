@@ -23,8 +23,8 @@ Public Class CalcularForm
         Dim jj As Integer
         ' Value is a Decimal and is converted to Integer here.
         Dim NumGL As Integer = ARMAFormMdi.NumGLNumUpDwn.Value
-        ' Upper bounds are inclusive, so 3 levels give a 4 by 4 array; row 0 and column 0 stay
-        ' unused.
+        ' Upper bounds are inclusive, so the array has NumGL + 1 rows and 4 columns; row 0 and
+        ' column 0 stay unused.
         Dim Propiedades(NumGL, 3) As Double
 
 

@@ -11,9 +11,9 @@ Public Class InfoForm
         '########################################################################################
 
 
-        Dim hatchIZQ As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.SolidDiamond, Color.FromArgb(180, 0, 0), Color.FromArgb(173, 0, 0))
+        Dim hatchFondo As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.SolidDiamond, Color.FromArgb(180, 0, 0), Color.FromArgb(173, 0, 0))
         ' The hatch brush covers the whole client area before anything else is drawn.
-        grafgraf.Graphics.FillRectangle(hatchIZQ, Me.ClientRectangle)
+        grafgraf.Graphics.FillRectangle(hatchFondo, Me.ClientRectangle)
         ' The gaps between these six lines grow by 3, 4, 6, 8 and 10 px, from y = 287 to 318.
         grafgraf.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(232, 232, 232)), 2.0F), New PointF(0, 287), New PointF(567, 287))
         grafgraf.Graphics.DrawLine(New Pen(New SolidBrush(Color.FromArgb(232, 232, 232)), 2.0F), New PointF(0, 290), New PointF(567, 290))
@@ -75,7 +75,7 @@ Public Class InfoForm
         grafgraf.Graphics.DrawString("LHerreraC@instituto.example", fuente4, New SolidBrush(Color.FromArgb(230, 230, 0)), 250, 245)
 
         grafgraf.Render()
-        grafgraf.Dispose() : hatchIZQ.Dispose() : hatchIntegral.Dispose() : pbrush1.Dispose() : pbrush2.Dispose() : pbrush3.Dispose() : gpath.Dispose() : gpath1.Dispose() : gpath2.Dispose()
+        grafgraf.Dispose() : hatchFondo.Dispose() : hatchIntegral.Dispose() : pbrush1.Dispose() : pbrush2.Dispose() : pbrush3.Dispose() : gpath.Dispose() : gpath1.Dispose() : gpath2.Dispose()
         fuente1.Dispose() : fuente2.Dispose() : fuente3.Dispose() : fuente4.Dispose() : fuente5.Dispose() : fuente6.Dispose() : fuente7.Dispose()
     End Sub
 

@@ -43,16 +43,16 @@ Public Class ResultTablasForm
             While RowNumber.Length < ResultModDatGrdView.RowCount.ToString().Length
                 RowNumber = "0" & RowNumber
             End While
-            Dim FontSize As SizeF
-            FontSize = e.Graphics.MeasureString(RowNumber, Me.Font)
-            If ResultModDatGrdView.RowHeadersWidth < CInt(FontSize.Width + 20) Then
-                ResultModDatGrdView.RowHeadersWidth = CInt(FontSize.Width + 20)
+            Dim TxtSize As SizeF
+            TxtSize = e.Graphics.MeasureString(RowNumber, Me.Font)
+            If ResultModDatGrdView.RowHeadersWidth < CInt(TxtSize.Width + 20) Then
+                ResultModDatGrdView.RowHeadersWidth = CInt(TxtSize.Width + 20)
             End If
             Dim Brush As Brush
             Brush = SystemBrushes.ControlText
             e.Graphics.DrawString(RowNumber, Me.Font, Brush,
                 e.RowBounds.Location.X + 15,
-                e.RowBounds.Location.Y + ((e.RowBounds.Height - FontSize.Height) / 2))
+                e.RowBounds.Location.Y + ((e.RowBounds.Height - TxtSize.Height) / 2))
         Catch ex As Exception
             MessageBox.Show(ex.Message, "vb.net", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -272,7 +272,7 @@ Public Class ResultTablasForm
         ResultCombBox_SelectedIndexChanged(sender, e)
     End Sub
 
-    Private Sub ResultadosModForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub ResultTablasForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' The grid keeps fixed margins, so it grows and shrinks with the form.
         ResultModDatGrdView.Size = New Size(Me.Width - 40, Me.Height - 108)
     End Sub
