@@ -57,7 +57,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J9_Calcular_BloqueaEntradasYGeneraElVientoDelModelo()
+    Public Sub Calcular_BloqueaEntradasYGeneraElVientoDelModelo()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Calcular(m, "Kaimal")
@@ -75,7 +75,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J9_Calcular_EspectroYTerrenoCambianElViento()
+    Public Sub Calcular_EspectroYTerrenoCambianElViento()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    m.TipoTerrenoComboBox.SelectedIndex = 0
@@ -91,7 +91,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J9_Calcular_CeldaVaciaDaErrorYCancelarNoCalcula()
+    Public Sub Calcular_CeldaVaciaDaErrorYCancelarNoCalcula()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    m.PropDatGrdView.Rows(1).Cells(2).Value = ""
@@ -109,7 +109,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J11_ResultadosNumericos_TablasYAjustes()
+    Public Sub ResultadosNumericos_TablasYAjustes()
         EnTablas(Sub(m, r)
                      Dim g As DataGridView = r.ResultModDatGrdView
                      Assert.Equal("Velocidad de Viento, solo Turbulencia", r.ResultCombBox.Text)
@@ -130,7 +130,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J11_ResultadosNumericos_DecimalesDe0a15YAnchoDe50a200()
+    Public Sub ResultadosNumericos_DecimalesDe0a15YAnchoDe50a200()
         EnTablas(Sub(m, r)
                      r.ResultCombBox.SelectedIndex = 0
                      For Each Malo As String In {"16", "-1", "x"}
@@ -154,7 +154,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J12_Graficas_ClicDerechoGraficaLaColumna()
+    Public Sub Graficas_ClicDerechoGraficaLaColumna()
         EnTablas(Sub(m, r)
                      Ui.Disparar(r.ResultModDatGrdView, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(1, 10, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
                      Assert.True(r.DatGrdViewContMenStr.Visible)
@@ -188,7 +188,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J12_Graficas_CincoComoMaximoYCerrarUnaLiberaSuLugar()
+    Public Sub Graficas_CincoComoMaximoYCerrarUnaLiberaSuLugar()
         EnTablas(Sub(m, r)
                      For i As Integer = 1 To 5
                          r.GrafColToolStripMenuItem.PerformClick()
@@ -207,7 +207,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J13_Reporte_PideNombreEscribeElReporteYLoGuardaEnRtf()
+    Public Sub Reporte_PideNombreEscribeElReporteYLoGuardaEnRtf()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Calcular(m, "Kaimal")
@@ -236,7 +236,7 @@ Public Class ModeloTests
     End Sub
 
     <Fact>
-    Public Sub J13_Reporte_BloquesDeCincoColumnasSoloTablasMarcadasYVacioNoSeGuarda()
+    Public Sub Reporte_BloquesDeCincoColumnasSoloTablasMarcadasYVacioNoSeGuarda()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    m.NumGLNumUpDwn.Value = 7

@@ -36,7 +36,7 @@ Public Class VentanaPrincipalTests
     End Function
 
     <Fact>
-    Public Sub J1_Inicio_PresentacionLuegoVentanaConTresPuntosDibujados()
+    Public Sub Inicio_PresentacionLuegoVentanaConTresPuntosDibujados()
         Ui.Run(Sub()
                    Dim Desde As Date = Date.Now
                    Inicio()
@@ -56,7 +56,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J2_NombreDelProyecto()
+    Public Sub NombreDelProyecto()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Teclear("Título del Proyecto", "Torre Norte")
@@ -66,7 +66,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J2_NombreDelProyecto_CancelarPreguntaDeNuevoYMasDe100CaracteresDaError()
+    Public Sub NombreDelProyecto_CancelarPreguntaDeNuevoYMasDe100CaracteresDaError()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Pulsar("Título del Proyecto", "Cancel")
@@ -81,7 +81,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J3_NumeroDePuntos_AgregaFilasVaciasYQuitaLasUltimas()
+    Public Sub NumeroDePuntos_AgregaFilasVaciasYQuitaLasUltimas()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    m.ArchivoLabel.Text = "Archivo de Texto cargado"
@@ -99,7 +99,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J4_EditarCelda_NumeroConPuntoPasa()
+    Public Sub EditarCelda_NumeroConPuntoPasa()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Teclea(m, "12.75")
@@ -108,7 +108,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J4_EditarCelda_DosPuntosPuntoSoloOLetraDanErrorYVacianLaCelda()
+    Public Sub EditarCelda_DosPuntosPuntoSoloOLetraDanErrorYVacianLaCelda()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    For Each Malo As String In {"1.2.3", "7a", "."}
@@ -122,7 +122,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J5_Nuevo_DosFilasVacias()
+    Public Sub Nuevo_DosFilasVacias()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    m.NuevoToolStripMenuItem.PerformClick()
@@ -132,7 +132,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J6_CargarArchivo_DesdeElMenu()
+    Public Sub CargarArchivo_DesdeElMenu()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Dim Ruta As String = Texto("Puntos" & vbCrLf & "x y Vm" & vbCrLf & "--" & vbCrLf &
@@ -149,7 +149,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J6_CargarArchivo_DesdeLaBarra()
+    Public Sub CargarArchivo_DesdeLaBarra()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Dim Ruta As String = Texto("x y Vm" & vbCrLf & "1" & vbTab & "2" & vbTab & "3" & vbCrLf & "4" & vbTab & "5" & vbTab & "6" & vbCrLf)
@@ -163,7 +163,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J6_CargarArchivo_ValorNoNumericoOLineaCortaDanErrorYCancelarNoCambiaNada()
+    Public Sub CargarArchivo_ValorNoNumericoOLineaCortaDanErrorYCancelarNoCambiaNada()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Pulsar("Abrir documento", "Cancel")
@@ -182,7 +182,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J7_Unidades_EncabezadosSiguenLaUnidadElegida()
+    Public Sub Unidades_EncabezadosSiguenLaUnidadElegida()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Assert.Equal(1, m.UnidadesTolStrCombBox.Items.Count)
@@ -194,7 +194,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J8_AyudaDelTerreno_SeMuestraJuntoAlPunteroYSeCierraAlSalir()
+    Public Sub AyudaDelTerreno_SeMuestraJuntoAlPunteroYSeCierraAlSalir()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Disparar(m.AyudaTipoTerrBtn, "OnMouseEnter", EventArgs.Empty)
@@ -209,7 +209,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J10_Desbloquear_CancelarMantieneYAceptarHabilitaLasEntradas()
+    Public Sub Desbloquear_CancelarMantieneYAceptarHabilitaLasEntradas()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Calcular(m, "Kaimal")
@@ -226,7 +226,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J14_AcercaDe_DibujaLaVentana()
+    Public Sub AcercaDe_DibujaLaVentana()
         Ui.Run(Sub()
                    Dim m = Ui.Principal()
                    Ui.Responder("Acerca de SVTpro", Sub(f)
@@ -242,7 +242,7 @@ Public Class VentanaPrincipalTests
     End Sub
 
     <Fact>
-    Public Sub J15_Salir_CierraLaVentanaYTerminaElPrograma()
+    Public Sub Salir_CierraLaVentanaYTerminaElPrograma()
         Ui.Run(Sub()
                    Dim Presentacion = Inicio()
                    Dim m = Programa.Forms.ARMAFormMdi
